@@ -149,8 +149,6 @@ Partial Public Class XCTUserControl
     Dim mLockBalloons As Boolean = False
     Dim mShowCommands As Boolean = False
 
-    Public Property treeElementsDictonary As Hashtable
-
 
     ''showing the number of the selected items when multiselect in grid whether checked or not? This would reflect in the selection in the model.
     Private selectionChnaged As Boolean = False
@@ -173,6 +171,7 @@ Partial Public Class XCTUserControl
 
         ' Add any initialization after the InitializeComponent() call.
         mTreeList = New ExtTreeList
+        SetTreeList()
         iconRectangle = New Dictionary(Of XtraTabPage, Rectangle)()
         ' The style must be registered before "MyStyle" is assigned on the next line.
         DevExpress.XtraTab.Registrator.PaintStyleCollection.DefaultPaintStyles.Add(New MySkinViewInfoRegistrator)

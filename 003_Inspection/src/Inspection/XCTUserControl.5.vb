@@ -325,7 +325,7 @@ Namespace Inspection
         Private Sub KeyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles contextMenuItemKey.CheckStateChanged
             If mInitialized Then
                 If (gridViewCharacteristics.FocusedRowHandle >= 0) Then
-                    UpdateSelectedItemsField(NameOf(ExtCADObject.Key), contextMenuItemKey.Checked)
+                    UpdateSelectedItemsField(NameOf(ExtDrariViaCharacteristic.Key), contextMenuItemKey.Checked)
 
                     RaiseEvent DataChanged(Me, DirectCast(gridViewCharacteristics.GetRow(gridViewCharacteristics.FocusedRowHandle), ExtCADObject), "Key")
 
@@ -338,7 +338,7 @@ Namespace Inspection
                     ' selectionChnaged is True only while the field update and the DataChanged
                     ' event run.
                     selectionChnaged = True
-                    UpdateSelectedItemsField(NameOf(ExtCADObject.Selected), contextMenuItemSelectExtraction.Checked)
+                    UpdateSelectedItemsField(NameOf(ExtDrariViaCharacteristic.Selected), contextMenuItemSelectExtraction.Checked)
 
                     RaiseEvent DataChanged(Me, DirectCast(gridViewCharacteristics.GetRow(gridViewCharacteristics.FocusedRowHandle), ExtCADObject), "Selected")
 

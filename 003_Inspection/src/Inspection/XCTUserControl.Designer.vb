@@ -54,5 +54,266 @@ Partial Class XCTUserControl
     Friend WithEvents contextMenuItemLockBalloonNumber As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents contextMenuItemUnLockBalloonNumber As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnAddCharacteristic As System.Windows.Forms.ToolStripButton
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Creates the controls the pieces use and lays them out: toolbar and title on top, the feature
+    ''' tree panel on the left, the properties panel on the right and the tab control (characteristic
+    ''' grid, sheet/view tree with its side grid) in the middle. Images are blank placeholders.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim blank As New System.Drawing.Bitmap(16, 16)
+
+        'Toolbar and its buttons
+        Me.toolStripCharMgr = New System.Windows.Forms.ToolStrip()
+        Me.btnCreateNewProject = New System.Windows.Forms.ToolStripButton("New project")
+        Me.btnRedoExtract = New System.Windows.Forms.ToolStripButton("Extract")
+        Me.btnBalloonDocument = New System.Windows.Forms.ToolStripButton("Balloon")
+        Me.btnAddCharacteristic = New System.Windows.Forms.ToolStripButton("Add")
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnExportToExcel = New System.Windows.Forms.ToolStripButton("Excel")
+        Me.exportToSA = New System.Windows.Forms.ToolStripButton("Project")
+        Me.ExportPDF = New System.Windows.Forms.ToolStripButton("2D PDF")
+        Me.ExportThreeDPDF = New System.Windows.Forms.ToolStripButton("3D PDF")
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.toolStripCharMgr.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnCreateNewProject, Me.btnRedoExtract, Me.btnBalloonDocument, Me.btnAddCharacteristic, Me.ToolStripSeparator1, Me.btnExportToExcel, Me.exportToSA, Me.ExportPDF, Me.ExportThreeDPDF, Me.ToolStripSeparator2})
+        Me.toolStripCharMgr.Name = "toolStripCharMgr"
+        Me.toolStripCharMgr.Dock = System.Windows.Forms.DockStyle.Top
+
+        'The feature tree's tool strip
+        Me.toolStripCharTree = New System.Windows.Forms.ToolStrip()
+        Me.btnExpand = New System.Windows.Forms.ToolStripButton("Expand")
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnCollapse = New System.Windows.Forms.ToolStripButton("Collapse")
+        Me.toolStripCharTree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnExpand, Me.ToolStripSeparator3, Me.btnCollapse})
+        Me.toolStripCharTree.Name = "toolStripCharTree"
+        Me.toolStripCharTree.Dock = System.Windows.Forms.DockStyle.Top
+
+        'The grid's context menu and its grouping submenu
+        Me.GridViewMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.contextMenuItemSelectExtraction = New System.Windows.Forms.ToolStripMenuItem("Selected")
+        Me.contextMenuItemKey = New System.Windows.Forms.ToolStripMenuItem("Key")
+        Me.contextMenuItemAccept = New System.Windows.Forms.ToolStripMenuItem("Accept")
+        Me.contextMenuItemAcceptAll = New System.Windows.Forms.ToolStripMenuItem("Accept all")
+        Me.contextMenuItemZoomToSelection = New System.Windows.Forms.ToolStripMenuItem("Zoom to selection")
+        Me.contextMenuItemLockBalloonNumber = New System.Windows.Forms.ToolStripMenuItem("Lock balloon number")
+        Me.contextMenuItemUnLockBalloonNumber = New System.Windows.Forms.ToolStripMenuItem("Unlock balloon number")
+        Me.contextMenuItemSpecialSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.contextMenuItemNoteSplit = New System.Windows.Forms.ToolStripMenuItem("Split note")
+        Me.contextMenuItemMerge = New System.Windows.Forms.ToolStripMenuItem("Merge")
+        Me.contextMenuGrouping = New System.Windows.Forms.ToolStripMenuItem("Grouping")
+        Me.contextMenuItemGroup = New System.Windows.Forms.ToolStripMenuItem("Group")
+        Me.contextMenuGroupItemWithSharedBalloon = New System.Windows.Forms.ToolStripMenuItem("Group with shared balloon")
+        Me.contextMenuItemUngroup = New System.Windows.Forms.ToolStripMenuItem("Ungroup")
+        Me.contextMenuItemQtySplit = New System.Windows.Forms.ToolStripMenuItem("Split by quantity")
+        Me.contextMenuItemQtyMerge = New System.Windows.Forms.ToolStripMenuItem("Merge")
+        Me.contextMenuItemSelectExtraction.CheckOnClick = True
+        Me.contextMenuItemKey.CheckOnClick = True
+        Me.contextMenuGrouping.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextMenuItemGroup, Me.contextMenuGroupItemWithSharedBalloon, Me.contextMenuItemUngroup, Me.contextMenuItemQtySplit, Me.contextMenuItemQtyMerge})
+        Me.GridViewMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextMenuItemSelectExtraction, Me.contextMenuItemKey, Me.contextMenuItemAccept, Me.contextMenuItemAcceptAll, Me.contextMenuItemZoomToSelection, Me.contextMenuItemLockBalloonNumber, Me.contextMenuItemUnLockBalloonNumber, Me.contextMenuItemSpecialSeparator, Me.contextMenuItemNoteSplit, Me.contextMenuItemMerge, Me.contextMenuGrouping})
+        Me.GridViewMenuStrip.Name = "GridViewMenuStrip"
+
+        'Image lists, tool tips and the components that only hold settings
+        Me.TreeNodeImageList = New System.Windows.Forms.ImageList(Me.components)
+        For Each key As String In {"Dimension", "GTOL", "Note", "HoleCallout", "WeldSymbol", "SurfaceFinishSymbol"}
+            Me.TreeNodeImageList.Images.Add(key, blank)
+        Next
+        Me.HelpImages = New DevExpress.Utils.ImageCollection(Me.components)
+        For Each key As String In {"help", "helpHover", "helpPressed"}
+            Me.HelpImages.AddImage(blank, key)
+        Next
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.ToolTipController1 = New DevExpress.Utils.ToolTipController(Me.components)
+        Me.tabPageToolTipController = New DevExpress.Utils.ToolTipController(Me.components)
+        Me.DefaultLookAndFeel1 = New DevExpress.LookAndFeel.DefaultLookAndFeel(Me.components)
+        Me.BarAndDockingController1 = New DevExpress.XtraBars.BarAndDockingController(Me.components)
+        Me.AlertControl1 = New DevExpress.XtraBars.Alerter.AlertControl(Me.components)
+
+        'Title label with the help button
+        Me.lblDrariVia = New DevExpress.XtraEditors.LabelControl()
+        Me.btnHelp = New DevExpress.XtraEditors.SimpleButton()
+        Me.btnHelp.Name = "btnHelp"
+        Me.btnHelp.Text = "?"
+        Me.btnHelp.ImageList = Me.HelpImages
+        Me.btnHelp.ImageIndex = 0
+        Me.btnHelp.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btnHelp.Size = New System.Drawing.Size(24, 24)
+        Me.lblDrariVia.Name = "lblDrariVia"
+        Me.lblDrariVia.Text = "Inspection"
+        Me.lblDrariVia.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
+        Me.lblDrariVia.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lblDrariVia.Size = New System.Drawing.Size(300, 26)
+        Me.lblDrariVia.Controls.Add(Me.btnHelp)
+
+        'Repository editors of the property grid
+        Me.memoEditComments = New DevExpress.XtraEditors.Repository.RepositoryItemMemoEdit()
+        Me.memoEditValue = New DevExpress.XtraEditors.Repository.RepositoryItemMemoEdit()
+        Me.checkEditKey = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
+        Me.checkEditReference = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
+        Me.checkEditSelected = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
+        Me.cboClassifications = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
+        Me.cboAQL = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
+        Me.cboMethods = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
+        Me.cboProcesses = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
+        Me.cboQty = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
+        Me.textEditQty = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit()
+
+        'Property grid with its editor rows, bound to the characteristic's fields
+        Me.mPropGrid = New DevExpress.XtraVerticalGrid.PropertyGridControl()
+        Me.rowSelected = NewEditorRow("rowSelected", "Selected", "Selected", Me.checkEditSelected, False)
+        Me.rowCharNumber = NewEditorRow("rowCharNumber", "Char. No.", "AttributeNumber", Nothing, True)
+        Me.rowBalloonNumber = NewEditorRow("rowBalloonNumber", "Balloon", "BalloonNumber", Nothing, True)
+        Me.rowZone = NewEditorRow("rowZone", "Zone", "Zone", Nothing, True)
+        Me.rowValue = NewEditorRow("rowValue", "Value", "ValueString", Me.memoEditValue, False)
+        Me.rowUnits = NewEditorRow("rowUnits", "Units", "UnitsStr", Nothing, True)
+        Me.rowPlusTol = NewEditorRow("rowPlusTol", "+ Tol", "PlusTolValueStr", Nothing, False)
+        Me.rowMinusTol = NewEditorRow("rowMinusTol", "- Tol", "MinusTolValueStr", Nothing, False)
+        Me.rowUpperLimit = NewEditorRow("rowUpperLimit", "Upper limit", "DimUpperLimitStr", Nothing, True)
+        Me.rowLowerLimit = NewEditorRow("rowLowerLimit", "Lower limit", "DimLowerLimitStr", Nothing, True)
+        Me.rowClassification = NewEditorRow("rowClassification", "Classification", "DisplayClassification", Me.cboClassifications, False)
+        Me.rowMethod = NewEditorRow("rowMethod", "Method", "InspectionMethod", Me.cboMethods, False)
+        Me.rowProcess = NewEditorRow("rowProcess", "Process", "Process", Me.cboProcesses, False)
+        Me.rowAQL = NewEditorRow("rowAQL", "AQL", "AQL", Me.cboAQL, False)
+        Me.rowSampleSize = NewEditorRow("rowSampleSize", "Sample size", "SampleSize", Nothing, True)
+        Me.rowAccept = NewEditorRow("rowAccept", "Accept", "Accept", Nothing, True)
+        Me.rowReject = NewEditorRow("rowReject", "Reject", "Reject", Nothing, True)
+        Me.rowQty = NewEditorRow("rowQty", "Quantity", "AttributeOccurrences", Me.textEditQty, False)
+        Me.rowKey = NewEditorRow("rowKey", "Key", "Key", Me.checkEditKey, False)
+        Me.rowReference = NewEditorRow("rowReference", "Reference", "Reference", Me.checkEditReference, False)
+        Me.rowComment = NewEditorRow("rowComment", "Comments", "Comment", Me.memoEditComments, False)
+        Me.rowSubType = NewEditorRow("rowSubType", "Sub type", "DisplaySubType", Nothing, True)
+        Me.rowSheet = NewEditorRow("rowSheet", "Sheet", "Sheet", Nothing, True)
+        Me.rowView = NewEditorRow("rowView", "View", "View", Nothing, True)
+        'The characteristic has no configuration field, so this row keeps its caption only
+        Me.rowConfiguration = NewEditorRow("rowConfiguration", "Configuration", "", Nothing, True)
+        Me.mPropGrid.Name = "mPropGrid"
+        Me.mPropGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.mPropGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.memoEditComments, Me.memoEditValue, Me.checkEditKey, Me.checkEditReference, Me.checkEditSelected, Me.cboClassifications, Me.cboAQL, Me.cboMethods, Me.cboProcesses, Me.cboQty, Me.textEditQty})
+        Me.mPropGrid.Rows.AddRange(New DevExpress.XtraVerticalGrid.Rows.BaseRow() {Me.rowSelected, Me.rowCharNumber, Me.rowBalloonNumber, Me.rowZone, Me.rowValue, Me.rowUnits, Me.rowPlusTol, Me.rowMinusTol, Me.rowUpperLimit, Me.rowLowerLimit, Me.rowClassification, Me.rowMethod, Me.rowProcess, Me.rowAQL, Me.rowSampleSize, Me.rowAccept, Me.rowReject, Me.rowQty, Me.rowKey, Me.rowReference, Me.rowComment, Me.rowSubType, Me.rowSheet, Me.rowView})
+
+        'Dock manager with the feature-tree and properties panels
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.TreeDockPanel = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.TreeDockPanel_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.PropertiesDockPanel = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.PropertiesDockPanel_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.DockManager1.Controller = Me.BarAndDockingController1
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.TreeDockPanel, Me.PropertiesDockPanel})
+        Me.TreeDockPanel_Container.Name = "TreeDockPanel_Container"
+        Me.TreeDockPanel_Container.Controls.Add(Me.toolStripCharTree)
+        Me.TreeDockPanel.Name = "TreeDockPanel"
+        Me.TreeDockPanel.Text = "Characteristics"
+        Me.TreeDockPanel.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left
+        Me.TreeDockPanel.Size = New System.Drawing.Size(280, 500)
+        Me.TreeDockPanel.Controls.Add(Me.TreeDockPanel_Container)
+        Me.PropertiesDockPanel_Container.Name = "PropertiesDockPanel_Container"
+        Me.PropertiesDockPanel_Container.Controls.Add(Me.mPropGrid)
+        Me.PropertiesDockPanel.Name = "PropertiesDockPanel"
+        Me.PropertiesDockPanel.Text = "Properties"
+        Me.PropertiesDockPanel.Dock = DevExpress.XtraBars.Docking.DockingStyle.Right
+        Me.PropertiesDockPanel.Size = New System.Drawing.Size(300, 500)
+        Me.PropertiesDockPanel.Controls.Add(Me.PropertiesDockPanel_Container)
+
+        'Characteristic grid
+        Me.gridCtrlCharacteristics = New DevExpress.XtraGrid.GridControl()
+        Me.gridViewCharacteristics = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.gridColID = NewGridColumn("gridColID", "ID", "GUID", -1)
+        Me.gridColCharNo = NewGridColumn("gridColCharNo", "Char. No.", "BalloonNumber", 0)
+        Me.gridColSheet = NewGridColumn("gridColSheet", "Sheet", "Sheet", 1)
+        Me.gridColView = NewGridColumn("gridColView", "View", "View", 2)
+        Me.gridColType = NewGridColumn("gridColType", "Type", "DisplayType", 3)
+        Me.gridColSpec = NewGridColumn("gridColSpec", "Specification", "ValueString", 4)
+        Me.gridViewCharacteristics.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gridColID, Me.gridColCharNo, Me.gridColSheet, Me.gridColView, Me.gridColType, Me.gridColSpec})
+        Me.gridViewCharacteristics.GridControl = Me.gridCtrlCharacteristics
+        Me.gridViewCharacteristics.Name = "gridViewCharacteristics"
+        Me.gridViewCharacteristics.OptionsBehavior.Editable = False
+        Me.gridViewCharacteristics.OptionsSelection.MultiSelect = True
+        Me.gridCtrlCharacteristics.MainView = Me.gridViewCharacteristics
+        Me.gridCtrlCharacteristics.Name = "gridCtrlCharacteristics"
+        Me.gridCtrlCharacteristics.AllowDrop = True
+        Me.gridCtrlCharacteristics.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gridCtrlCharacteristics.ToolTipController = Me.ToolTipController1
+
+        'Sheet/view tree with its side grid
+        Me.TreeView1 = New Inspection.ExtBufferedTreeView()
+        Me.treeGridCtrlCharacteristics = New DevExpress.XtraGrid.GridControl()
+        Me.treeGridViewCharacteristics = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.treeGridColID = NewGridColumn("treeGridColID", "ID", "GUID", -1)
+        Me.treeGridColCharNo = NewGridColumn("treeGridColCharNo", "Char. No.", "BalloonNumber", 0)
+        Me.treeGridColType = NewGridColumn("treeGridColType", "Type", "DisplayType", 1)
+        Me.treeGridColSpec = NewGridColumn("treeGridColSpec", "Specification", "ValueString", 2)
+        Me.treeGridViewCharacteristics.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.treeGridColID, Me.treeGridColCharNo, Me.treeGridColType, Me.treeGridColSpec})
+        Me.treeGridViewCharacteristics.GridControl = Me.treeGridCtrlCharacteristics
+        Me.treeGridViewCharacteristics.Name = "treeGridViewCharacteristics"
+        Me.treeGridViewCharacteristics.OptionsBehavior.Editable = False
+        Me.treeGridCtrlCharacteristics.MainView = Me.treeGridViewCharacteristics
+        Me.treeGridCtrlCharacteristics.Name = "treeGridCtrlCharacteristics"
+        Me.treeGridCtrlCharacteristics.Location = New System.Drawing.Point(230, 0)
+        Me.treeGridCtrlCharacteristics.Size = New System.Drawing.Size(300, 200)
+        Me.TreeView1.Name = "TreeView1"
+        Me.TreeView1.AllowDrop = True
+        Me.TreeView1.HideSelection = False
+        Me.TreeView1.Dock = System.Windows.Forms.DockStyle.Fill
+
+        'Tab control with the grid page and the sheet/view page
+        Me.XtraTabControl1 = New DevExpress.XtraTab.XtraTabControl()
+        Me.XtraTabPage1 = New DevExpress.XtraTab.XtraTabPage()
+        Me.XtraTabPage2 = New DevExpress.XtraTab.XtraTabPage()
+        Me.XtraTabPage1.Name = "XtraTabPage1"
+        Me.XtraTabPage1.Text = "Characteristics"
+        Me.XtraTabPage1.Controls.Add(Me.gridCtrlCharacteristics)
+        Me.XtraTabPage2.Name = "XtraTabPage2"
+        Me.XtraTabPage2.Text = "Sheets and views"
+        Me.XtraTabPage2.Controls.Add(Me.treeGridCtrlCharacteristics)
+        Me.XtraTabPage2.Controls.Add(Me.TreeView1)
+        Me.XtraTabControl1.Name = "XtraTabControl1"
+        Me.XtraTabControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XtraTabControl1.ToolTipController = Me.tabPageToolTipController
+        Me.XtraTabControl1.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.XtraTabPage1, Me.XtraTabPage2})
+        Me.XtraTabControl1.SelectedTabPage = Me.XtraTabPage1
+
+        'The control: the last one added docks first
+        Me.Name = "XCTUserControl"
+        Me.Size = New System.Drawing.Size(1000, 600)
+        Me.Controls.Add(Me.XtraTabControl1)
+        Me.Controls.Add(Me.PropertiesDockPanel)
+        Me.Controls.Add(Me.TreeDockPanel)
+        Me.Controls.Add(Me.lblDrariVia)
+        Me.Controls.Add(Me.toolStripCharMgr)
+    End Sub
+
+    Private Shared Function NewEditorRow(ByVal name As String, ByVal caption As String, ByVal fieldName As String,
+                                         ByVal edit As DevExpress.XtraEditors.Repository.RepositoryItem, ByVal isReadOnly As Boolean) As DevExpress.XtraVerticalGrid.Rows.EditorRow
+        Dim row As New DevExpress.XtraVerticalGrid.Rows.EditorRow()
+        row.Name = name
+        row.Properties.Caption = caption
+        row.Properties.FieldName = fieldName
+        row.Properties.RowEdit = edit
+        row.Properties.ReadOnly = isReadOnly
+        Return row
+    End Function
+
+    Private Shared Function NewGridColumn(ByVal name As String, ByVal caption As String, ByVal fieldName As String, ByVal visibleIndex As Integer) As DevExpress.XtraGrid.Columns.GridColumn
+        Dim column As New DevExpress.XtraGrid.Columns.GridColumn()
+        column.Name = name
+        column.Caption = caption
+        column.FieldName = fieldName
+        column.Visible = visibleIndex >= 0
+        column.VisibleIndex = visibleIndex
+        Return column
+    End Function
 End Class
 End Namespace

@@ -42,6 +42,11 @@ Partial Public Class XCTUserControl
     Public Const GDT_NOFRAMES_FONT As String = "SOLIDWORKS GDT"
     Public Const GDT_FONT_SIZE As Integer = 10
 
+    ''' <summary>
+    ''' Shared, like IsMouseOnIXFeatureManager: set by Extract, cleared by Accept All.
+    ''' </summary>
+    Public Shared mRedoHit As Boolean = False
+
     Private Const ScrollStartDelay As Integer = 50
     Private Const ScrollDelay As Integer = 25
 
