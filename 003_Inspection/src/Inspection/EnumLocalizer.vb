@@ -298,7 +298,7 @@ Class EnumLocalizer
                 item = New EnumDisplayer(Of ExtBalloonShapes_e)(ExtBalloonShapes_e.None, AppStrings.txtNone)
 
             Case Else
-                item = New EnumDisplayer(Of ExtBalloonShapes_e)(balloonShape, [Enum].GetName(GetType(ExtBalloonShapes_e), item))
+                item = New EnumDisplayer(Of ExtBalloonShapes_e)(balloonShape, [Enum].GetName(GetType(ExtBalloonShapes_e), balloonShape))
 
         End Select
 
@@ -349,7 +349,7 @@ Class EnumLocalizer
                 item = New EnumDisplayer(Of ExtBalloonFits_e)(balloonFit, AppStrings.txtTight)
 
             Case Else
-                item = New EnumDisplayer(Of ExtBalloonFits_e)(balloonFit, [Enum].GetName(GetType(ExtBalloonFits_e), item))
+                item = New EnumDisplayer(Of ExtBalloonFits_e)(balloonFit, [Enum].GetName(GetType(ExtBalloonFits_e), balloonFit))
 
         End Select
 
@@ -392,7 +392,7 @@ Class EnumLocalizer
                 item = New EnumDisplayer(Of ExtAttributeClassification_e)(classification, AppStrings.txtMinor)
 
             Case Else
-                item = New EnumDisplayer(Of ExtAttributeClassification_e)(classification, [Enum].GetName(GetType(ExtAttributeClassification_e), item))
+                item = New EnumDisplayer(Of ExtAttributeClassification_e)(classification, [Enum].GetName(GetType(ExtAttributeClassification_e), classification))
 
         End Select
 
@@ -434,7 +434,7 @@ Class EnumLocalizer
                 item = New EnumDisplayer(Of ExtAttributeSort_e)(sortOrder, AppStrings.txtUserDefined)
 
             Case Else
-                item = New EnumDisplayer(Of ExtAttributeSort_e)(sortOrder, [Enum].GetName(GetType(ExtAttributeSort_e), item))
+                item = New EnumDisplayer(Of ExtAttributeSort_e)(sortOrder, [Enum].GetName(GetType(ExtAttributeSort_e), sortOrder))
 
         End Select
 

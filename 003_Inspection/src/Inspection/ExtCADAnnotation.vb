@@ -246,7 +246,7 @@ Public Class ExtCADAnnotation
 
         Select Case info.Column.Name
             Case TYPE_Field
-                mType = info.NewCellData.ToString
+                mType = [Enum].Parse(GetType(ExtAttributeType_e), info.NewCellData.ToString)
         End Select
 
     End Sub

@@ -194,7 +194,7 @@ Partial Class ExtNoteExplosionForm
             For index As Integer = 0 To ExplodedNoteBindingSource.Count - 1
                 ExtNoteProcessor.AddChildToNote(mSubNotes, mCADNote, CType(ExplodedNoteBindingSource.Item(index), ExplodedNote).NoteText, baseNumbers(0), startingNumber)
             Next
-        ElseIf ExplodedNoteBindingSource.Count = 1 Then
+        ElseIf ExplodedNoteBindingSource.Count = 1 AndAlso baseNumbers.Length > 0 Then
             ' A single row keeps the bare base number because index 0 adds no suffix.
             ExtNoteProcessor.AddChildToNote(mSubNotes, mCADNote, CType(ExplodedNoteBindingSource.Item(0), ExplodedNote).NoteText, baseNumbers(0), 0)
         End If

@@ -69,7 +69,7 @@ Public Class ExtProjectTemplateOptions
     ''' <summary>
     ''' Returns True on success, or False after showing the error in a message box.
     ''' </summary>
-    Public Function SerializeObject(ByVal strVendor As String) As Boolean
+    Public Function SerializeObject(ByRef strVendor As String) As Boolean
         Try
             Dim xmlSer As New Xml.Serialization.XmlSerializer(GetType(ExtProjectTemplateOptions))
 
