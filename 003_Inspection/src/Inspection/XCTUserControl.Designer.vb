@@ -78,15 +78,15 @@ Partial Class XCTUserControl
 
         'Toolbar and its buttons
         Me.toolStripCharMgr = New System.Windows.Forms.ToolStrip()
-        Me.btnCreateNewProject = New System.Windows.Forms.ToolStripButton("New project")
-        Me.btnRedoExtract = New System.Windows.Forms.ToolStripButton("Extract")
-        Me.btnBalloonDocument = New System.Windows.Forms.ToolStripButton("Balloon")
-        Me.btnAddCharacteristic = New System.Windows.Forms.ToolStripButton("Add")
+        Me.btnCreateNewProject = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnCreateNewProject", "New project")
+        Me.btnRedoExtract = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnRedoExtract", "Extract")
+        Me.btnBalloonDocument = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnBalloonDocument", "Balloon")
+        Me.btnAddCharacteristic = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnAddCharacteristic", "Add")
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.btnExportToExcel = New System.Windows.Forms.ToolStripButton("Excel")
-        Me.exportToSA = New System.Windows.Forms.ToolStripButton("Project")
-        Me.ExportPDF = New System.Windows.Forms.ToolStripButton("2D PDF")
-        Me.ExportThreeDPDF = New System.Windows.Forms.ToolStripButton("3D PDF")
+        Me.btnExportToExcel = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnExportToExcel", "Excel")
+        Me.exportToSA = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "exportToSA", "Project")
+        Me.ExportPDF = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "ExportPDF", "2D PDF")
+        Me.ExportThreeDPDF = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "ExportThreeDPDF", "3D PDF")
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.toolStripCharMgr.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnCreateNewProject, Me.btnRedoExtract, Me.btnBalloonDocument, Me.btnAddCharacteristic, Me.ToolStripSeparator1, Me.btnExportToExcel, Me.exportToSA, Me.ExportPDF, Me.ExportThreeDPDF, Me.ToolStripSeparator2})
         Me.toolStripCharMgr.Name = "toolStripCharMgr"
@@ -94,31 +94,31 @@ Partial Class XCTUserControl
 
         'The feature tree's tool strip
         Me.toolStripCharTree = New System.Windows.Forms.ToolStrip()
-        Me.btnExpand = New System.Windows.Forms.ToolStripButton("Expand")
+        Me.btnExpand = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnExpand", "Expand")
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
-        Me.btnCollapse = New System.Windows.Forms.ToolStripButton("Collapse")
+        Me.btnCollapse = NewToolStripItem(New System.Windows.Forms.ToolStripButton(), "btnCollapse", "Collapse")
         Me.toolStripCharTree.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnExpand, Me.ToolStripSeparator3, Me.btnCollapse})
         Me.toolStripCharTree.Name = "toolStripCharTree"
         Me.toolStripCharTree.Dock = System.Windows.Forms.DockStyle.Top
 
         'The grid's context menu and its grouping submenu
         Me.GridViewMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.contextMenuItemSelectExtraction = New System.Windows.Forms.ToolStripMenuItem("Selected")
-        Me.contextMenuItemKey = New System.Windows.Forms.ToolStripMenuItem("Key")
-        Me.contextMenuItemAccept = New System.Windows.Forms.ToolStripMenuItem("Accept")
-        Me.contextMenuItemAcceptAll = New System.Windows.Forms.ToolStripMenuItem("Accept all")
-        Me.contextMenuItemZoomToSelection = New System.Windows.Forms.ToolStripMenuItem("Zoom to selection")
-        Me.contextMenuItemLockBalloonNumber = New System.Windows.Forms.ToolStripMenuItem("Lock balloon number")
-        Me.contextMenuItemUnLockBalloonNumber = New System.Windows.Forms.ToolStripMenuItem("Unlock balloon number")
+        Me.contextMenuItemSelectExtraction = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemSelectExtraction", "Selected")
+        Me.contextMenuItemKey = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemKey", "Key")
+        Me.contextMenuItemAccept = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemAccept", "Accept")
+        Me.contextMenuItemAcceptAll = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemAcceptAll", "Accept all")
+        Me.contextMenuItemZoomToSelection = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemZoomToSelection", "Zoom to selection")
+        Me.contextMenuItemLockBalloonNumber = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemLockBalloonNumber", "Lock balloon number")
+        Me.contextMenuItemUnLockBalloonNumber = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemUnLockBalloonNumber", "Unlock balloon number")
         Me.contextMenuItemSpecialSeparator = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextMenuItemNoteSplit = New System.Windows.Forms.ToolStripMenuItem("Split note")
-        Me.contextMenuItemMerge = New System.Windows.Forms.ToolStripMenuItem("Merge")
-        Me.contextMenuGrouping = New System.Windows.Forms.ToolStripMenuItem("Grouping")
-        Me.contextMenuItemGroup = New System.Windows.Forms.ToolStripMenuItem("Group")
-        Me.contextMenuGroupItemWithSharedBalloon = New System.Windows.Forms.ToolStripMenuItem("Group with shared balloon")
-        Me.contextMenuItemUngroup = New System.Windows.Forms.ToolStripMenuItem("Ungroup")
-        Me.contextMenuItemQtySplit = New System.Windows.Forms.ToolStripMenuItem("Split by quantity")
-        Me.contextMenuItemQtyMerge = New System.Windows.Forms.ToolStripMenuItem("Merge")
+        Me.contextMenuItemNoteSplit = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemNoteSplit", "Split note")
+        Me.contextMenuItemMerge = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemMerge", "Merge")
+        Me.contextMenuGrouping = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuGrouping", "Grouping")
+        Me.contextMenuItemGroup = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemGroup", "Group")
+        Me.contextMenuGroupItemWithSharedBalloon = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuGroupItemWithSharedBalloon", "Group with shared balloon")
+        Me.contextMenuItemUngroup = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemUngroup", "Ungroup")
+        Me.contextMenuItemQtySplit = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemQtySplit", "Split by quantity")
+        Me.contextMenuItemQtyMerge = NewToolStripItem(New System.Windows.Forms.ToolStripMenuItem(), "contextMenuItemQtyMerge", "Merge")
         Me.contextMenuItemSelectExtraction.CheckOnClick = True
         Me.contextMenuItemKey.CheckOnClick = True
         Me.contextMenuGrouping.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextMenuItemGroup, Me.contextMenuGroupItemWithSharedBalloon, Me.contextMenuItemUngroup, Me.contextMenuItemQtySplit, Me.contextMenuItemQtyMerge})
@@ -131,9 +131,8 @@ Partial Class XCTUserControl
             Me.TreeNodeImageList.Images.Add(key, blank)
         Next
         Me.HelpImages = New DevExpress.Utils.ImageCollection(Me.components)
-        For Each key As String In {"help", "helpHover", "helpPressed"}
-            Me.HelpImages.AddImage(blank, key)
-        Next
+        'Normal, hover and pressed images of the help button
+        Me.HelpImages.Images.AddRange({blank, blank, blank})
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.ToolTipController1 = New DevExpress.Utils.ToolTipController(Me.components)
         Me.tabPageToolTipController = New DevExpress.Utils.ToolTipController(Me.components)
@@ -146,13 +145,11 @@ Partial Class XCTUserControl
         Me.btnHelp = New DevExpress.XtraEditors.SimpleButton()
         Me.btnHelp.Name = "btnHelp"
         Me.btnHelp.Text = "?"
-        Me.btnHelp.ImageList = Me.HelpImages
         Me.btnHelp.ImageIndex = 0
         Me.btnHelp.Dock = System.Windows.Forms.DockStyle.Right
         Me.btnHelp.Size = New System.Drawing.Size(24, 24)
         Me.lblDrariVia.Name = "lblDrariVia"
         Me.lblDrariVia.Text = "Inspection"
-        Me.lblDrariVia.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
         Me.lblDrariVia.Dock = System.Windows.Forms.DockStyle.Top
         Me.lblDrariVia.Size = New System.Drawing.Size(300, 26)
         Me.lblDrariVia.Controls.Add(Me.btnHelp)
@@ -213,17 +210,19 @@ Partial Class XCTUserControl
         Me.DockManager1.Form = Me
         Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.TreeDockPanel, Me.PropertiesDockPanel})
         Me.TreeDockPanel_Container.Name = "TreeDockPanel_Container"
+        Me.TreeDockPanel_Container.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TreeDockPanel_Container.Controls.Add(Me.toolStripCharTree)
         Me.TreeDockPanel.Name = "TreeDockPanel"
         Me.TreeDockPanel.Text = "Characteristics"
-        Me.TreeDockPanel.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left
+        Me.TreeDockPanel.Dock = System.Windows.Forms.DockStyle.Left
         Me.TreeDockPanel.Size = New System.Drawing.Size(280, 500)
         Me.TreeDockPanel.Controls.Add(Me.TreeDockPanel_Container)
         Me.PropertiesDockPanel_Container.Name = "PropertiesDockPanel_Container"
+        Me.PropertiesDockPanel_Container.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PropertiesDockPanel_Container.Controls.Add(Me.mPropGrid)
         Me.PropertiesDockPanel.Name = "PropertiesDockPanel"
         Me.PropertiesDockPanel.Text = "Properties"
-        Me.PropertiesDockPanel.Dock = DevExpress.XtraBars.Docking.DockingStyle.Right
+        Me.PropertiesDockPanel.Dock = System.Windows.Forms.DockStyle.Right
         Me.PropertiesDockPanel.Size = New System.Drawing.Size(300, 500)
         Me.PropertiesDockPanel.Controls.Add(Me.PropertiesDockPanel_Container)
 
@@ -294,6 +293,12 @@ Partial Class XCTUserControl
         Me.Controls.Add(Me.lblDrariVia)
         Me.Controls.Add(Me.toolStripCharMgr)
     End Sub
+
+    Private Shared Function NewToolStripItem(Of T As System.Windows.Forms.ToolStripItem)(ByVal item As T, ByVal name As String, ByVal text As String) As T
+        item.Name = name
+        item.Text = text
+        Return item
+    End Function
 
     Private Shared Function NewEditorRow(ByVal name As String, ByVal caption As String, ByVal fieldName As String,
                                          ByVal edit As DevExpress.XtraEditors.Repository.RepositoryItem, ByVal isReadOnly As Boolean) As DevExpress.XtraVerticalGrid.Rows.EditorRow

@@ -1,0 +1,92 @@
+Imports Inspection
+
+Public Class TaskPaneControlTests
+
+    ''' <summary>
+    ''' A drawing as the host hands it over: Sheet1 with a view of two dimensions, Sheet2 with a note
+    ''' on the sheet itself.
+    ''' </summary>
+    Private Shared Function NewDrawing() As ExtCADDrawing
+        Dim drawing As New ExtCADDrawing(Nothing, "part", "doc")
+        Dim sheet1 As New ExtSheet(drawing, "Sheet1", "s1", 0)
+        Dim view1 As New ExtView(sheet1, "View1", "v1", 0)
+        AddCharacteristic(New ExtDimension(New ExtCADAnnotation(view1, "D1", "a1", ExtAttributeType_e.Dimension), "D1", "c1"), "25.4")
+        AddCharacteristic(New ExtDimension(New ExtCADAnnotation(view1, "D2", "a2", ExtAttributeType_e.Dimension), "D2", "c2"), "12.7")
+        Dim sheet2 As New ExtSheet(drawing, "Sheet2", "s2", 1)
+        AddCharacteristic(New ExtNote(New ExtCADAnnotation(sheet2, "Note1", "a3", ExtAttributeType_e.Note), "Note1", "c3"), "DEBURR")
+        Return drawing
+    End Function
+
+    Private Shared Sub AddCharacteristic(ByVal characteristic As ExtDrariViaCharacteristic, ByVal value As String)
+        Dim annotation As ExtCADAnnotation = characteristic.Parent
+        characteristic.Sheet = annotation.GetSheetParent().Name
+        characteristic.View = annotation.Parent.Name
+        characteristic.ValueString = value
+        annotation.AddChild(characteristic)
+    End Sub
+
+    <Fact>
+    Public Sub DocumentGivesNumberedRowsSheetViewTreeAndSelectedRowInPropertyGrid()
+        Using pane As New XCTUserControl()
+            pane.StartNumber = 5
+            pane.DataSource = NewDrawing()
+            pane.UpdateDataControls(False)
+
+            Dim view = pane.gridViewCharacteristics
+            Dim rows = Enumerable.Range(0, view.RowCount).Select(Function(i) CType(view.GetRow(i), ExtDrariViaCharacteristic)).ToList()
+            Assert.Equal({"25.4", "12.7", "DEBURR"}, rows.Select(Function(c) c.ValueString))
+            Assert.Equal({"5", "6", "7"}, rows.Select(Function(c) c.BalloonNumber))
+
+            Dim tree = CType(pane.Controls.Find("TreeView1", True).Single(), TreeView)
+            Assert.Equal({"Sheet1", "Sheet2"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+            Assert.Equal({"View1"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+
+            pane.SelectItem(1)
+            Assert.Same(rows(1), pane.PropertyGrid.SelectedObject)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarButtonsRaiseTheirEvents()
+        Using pane As New XCTUserControl()
+            Dim raised As New List(Of String)
+            AddHandler pane.StartNewProject, Sub() raised.Add("StartNewProject")
+            AddHandler pane.Extract, Sub() raised.Add("Extract")
+            AddHandler pane.BalloonDocument, Sub() raised.Add("BalloonDocument")
+            AddHandler pane.AddCharacteristic, Sub() raised.Add("AddCharacteristic")
+            AddHandler pane.ExportToExcel, Sub() raised.Add("ExportToExcel")
+            AddHandler pane.ExportToStandAlone, Sub() raised.Add("ExportToStandAlone")
+            AddHandler pane.ExportToPDF, Sub() raised.Add("ExportToPDF")
+            AddHandler pane.ExportTo3DPDF, Sub() raised.Add("ExportTo3DPDF")
+            AddHandler pane.ExpandAllEvent, Sub() raised.Add("ExpandAll")
+            AddHandler pane.CollapseAllEvent, Sub() raised.Add("CollapseAll")
+            pane.SetIsDrawingDoc(True)
+
+            For Each strip As ToolStrip In {"toolStripCharMgr", "toolStripCharTree"}.Select(Function(n) pane.Controls.Find(n, True).Single())
+                For Each button In strip.Items.OfType(Of ToolStripButton)()
+                    button.PerformClick()
+                Next
+            Next
+
+            Assert.Equal({"StartNewProject", "Extract", "BalloonDocument", "AddCharacteristic", "ExportToExcel",
+                          "ExportToStandAlone", "ExportToPDF", "ExportTo3DPDF", "ExpandAll", "CollapseAll"}, raised)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanguageSetsTheStringsCultureAndReloadsTheTexts()
+        Using pane As New XCTUserControl()
+            Dim strip = CType(pane.Controls.Find("toolStripCharMgr", True).Single(), ToolStrip)
+            Try
+                pane.Language = "de-DE"
+
+                Assert.Equal("de-DE", AppStrings.Culture.Name)
+                Assert.Equal(AppStrings.tooltipExtractAgain, strip.Items("btnRedoExtract").ToolTipText)
+                Assert.Equal(AppStrings.txtSpecification, pane.gridViewCharacteristics.Columns("ValueString").Caption)
+            Finally
+                AppStrings.Culture = Nothing
+            End Try
+        End Using
+    End Sub
+
+End Class
