@@ -47,6 +47,18 @@ Namespace DevExpress.XtraTab
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public ReadOnly Property AppearancePage As New PageAppearance
 
+        Private mToolTipController As DevExpress.Utils.ToolTipController
+
+        Public Property ToolTipController As DevExpress.Utils.ToolTipController
+            Get
+                Return mToolTipController
+            End Get
+            Set(value As DevExpress.Utils.ToolTipController)
+                mToolTipController = value
+                If value IsNot Nothing Then value.Attach(Me)
+            End Set
+        End Property
+
         Public Property SelectedTabPage As XtraTabPage
             Get
                 Return TryCast(SelectedTab, XtraTabPage)

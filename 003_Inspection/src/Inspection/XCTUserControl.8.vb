@@ -342,9 +342,8 @@ Partial Public Class XCTUserControl
         ' The model answers cells by column Name and FindNodeByFieldValue looks up by FieldName,
         ' so each column carries its field in both.
         For Each field As String In {ExtCADObject.GUID_Field, ExtCADObject.Name_Field, ExtDrariViaCharacteristic.ValueString_Field}
-            Dim column As DevExpress.XtraTreeList.Columns.TreeListColumn = mTreeList.Columns.Add()
+            Dim column As DevExpress.XtraTreeList.Columns.TreeListColumn = mTreeList.Columns.AddField(field)
             column.Name = field
-            column.FieldName = field
             column.Visible = field <> ExtCADObject.GUID_Field
         Next
         mTreeList.EndInit()

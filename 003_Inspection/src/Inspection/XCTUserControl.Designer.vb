@@ -198,7 +198,7 @@ Partial Class XCTUserControl
         Me.mPropGrid.Name = "mPropGrid"
         Me.mPropGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.mPropGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.memoEditComments, Me.memoEditValue, Me.checkEditKey, Me.checkEditReference, Me.checkEditSelected, Me.cboClassifications, Me.cboAQL, Me.cboMethods, Me.cboProcesses, Me.cboQty, Me.textEditQty})
-        Me.mPropGrid.Rows.AddRange(New DevExpress.XtraVerticalGrid.Rows.BaseRow() {Me.rowSelected, Me.rowCharNumber, Me.rowBalloonNumber, Me.rowZone, Me.rowValue, Me.rowUnits, Me.rowPlusTol, Me.rowMinusTol, Me.rowUpperLimit, Me.rowLowerLimit, Me.rowClassification, Me.rowMethod, Me.rowProcess, Me.rowAQL, Me.rowSampleSize, Me.rowAccept, Me.rowReject, Me.rowQty, Me.rowKey, Me.rowReference, Me.rowComment, Me.rowSubType, Me.rowSheet, Me.rowView})
+        Me.mPropGrid.Rows.AddRange(New DevExpress.XtraVerticalGrid.Rows.EditorRow() {Me.rowSelected, Me.rowCharNumber, Me.rowBalloonNumber, Me.rowZone, Me.rowValue, Me.rowUnits, Me.rowPlusTol, Me.rowMinusTol, Me.rowUpperLimit, Me.rowLowerLimit, Me.rowClassification, Me.rowMethod, Me.rowProcess, Me.rowAQL, Me.rowSampleSize, Me.rowAccept, Me.rowReject, Me.rowQty, Me.rowKey, Me.rowReference, Me.rowComment, Me.rowSubType, Me.rowSheet, Me.rowView})
 
         'Dock manager with the feature-tree and properties panels
         Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
