@@ -3,8 +3,8 @@ Imports Inspection
 Public Class TaskPaneControlTests
 
     ''' <summary>
-    ''' A drawing as the host hands it over: Sheet1 with a view of two dimensions, Sheet2 with a note
-    ''' on the sheet itself.
+    ''' A drawing as the host hands it over: Sheet1 with a view of two dimensions and a note on the
+    ''' sheet itself, Sheet2 with a view of one dimension.
     ''' </summary>
     Private Shared Function NewDrawing() As ExtCADDrawing
         Dim drawing As New ExtCADDrawing(Nothing, "part", "doc")
@@ -12,8 +12,10 @@ Public Class TaskPaneControlTests
         Dim view1 As New ExtView(sheet1, "View1", "v1", 0)
         AddCharacteristic(New ExtDimension(New ExtCADAnnotation(view1, "D1", "a1", ExtAttributeType_e.Dimension), "D1", "c1"), "25.4")
         AddCharacteristic(New ExtDimension(New ExtCADAnnotation(view1, "D2", "a2", ExtAttributeType_e.Dimension), "D2", "c2"), "12.7")
+        AddCharacteristic(New ExtNote(New ExtCADAnnotation(sheet1, "Note1", "a3", ExtAttributeType_e.Note), "Note1", "c3"), "DEBURR")
         Dim sheet2 As New ExtSheet(drawing, "Sheet2", "s2", 1)
-        AddCharacteristic(New ExtNote(New ExtCADAnnotation(sheet2, "Note1", "a3", ExtAttributeType_e.Note), "Note1", "c3"), "DEBURR")
+        Dim section As New ExtView(sheet2, "Section A", "v2", 0)
+        AddCharacteristic(New ExtDimension(New ExtCADAnnotation(section, "D3", "a4", ExtAttributeType_e.Dimension), "D3", "c4"), "8.0")
         Return drawing
     End Function
 
@@ -27,19 +29,22 @@ Public Class TaskPaneControlTests
 
     <Fact>
     Public Sub DocumentGivesNumberedRowsSheetViewTreeAndSelectedRowInPropertyGrid()
-        Using pane As New XCTUserControl()
+        Using form As New Form(), pane As New XCTUserControl()
+            form.Controls.Add(pane)
+            form.Show()
             pane.StartNumber = 5
             pane.DataSource = NewDrawing()
             pane.UpdateDataControls(False)
 
             Dim view = pane.gridViewCharacteristics
             Dim rows = Enumerable.Range(0, view.RowCount).Select(Function(i) CType(view.GetRow(i), ExtDrariViaCharacteristic)).ToList()
-            Assert.Equal({"25.4", "12.7", "DEBURR"}, rows.Select(Function(c) c.ValueString))
-            Assert.Equal({"5", "6", "7"}, rows.Select(Function(c) c.BalloonNumber))
+            Assert.Equal({"25.4", "12.7", "DEBURR", "8.0"}, rows.Select(Function(c) c.ValueString))
+            Assert.Equal({"5", "6", "7", "8"}, rows.Select(Function(c) c.BalloonNumber))
 
             Dim tree = CType(pane.Controls.Find("TreeView1", True).Single(), TreeView)
             Assert.Equal({"Sheet1", "Sheet2"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
             Assert.Equal({"View1"}, tree.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+            Assert.Equal({"Section A"}, tree.Nodes(1).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
 
             pane.SelectItem(1)
             Assert.Same(rows(1), pane.PropertyGrid.SelectedObject)

@@ -150,6 +150,7 @@ Partial Class XCTUserControl
         Me.btnHelp.Size = New System.Drawing.Size(24, 24)
         Me.lblDrariVia.Name = "lblDrariVia"
         Me.lblDrariVia.Text = "Inspection"
+        Me.lblDrariVia.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.lblDrariVia.Dock = System.Windows.Forms.DockStyle.Top
         Me.lblDrariVia.Size = New System.Drawing.Size(300, 26)
         Me.lblDrariVia.Controls.Add(Me.btnHelp)
