@@ -18,6 +18,7 @@ Module TaskPaneHost
         Dim pane As New XCTUserControl()
         pane.Dock = DockStyle.Fill
         pane.ShowCommandButtons = True
+        pane.Language = Globalization.CultureInfo.CurrentUICulture.Name
         pane.StartNumber = 1
         pane.Methods = {"Caliper", "Micrometer", "CMM", "Visual"}
         pane.Processes = {"Milling", "Turning", "Grinding"}
@@ -32,10 +33,13 @@ Module TaskPaneHost
         form.Size = New System.Drawing.Size(1200, 720)
         form.Controls.Add(pane)
 
-        pane.DataSource = drawing
-        pane.TreeList.DataSource = drawing
-        pane.TreeList.ExpandAll()
-        pane.UpdateDataControls(False)
+        ' As in the CAD host, the document reaches the pane once the pane is up.
+        AddHandler form.Shown, Sub()
+                                   pane.DataSource = drawing
+                                   pane.TreeList.DataSource = drawing
+                                   pane.TreeList.ExpandAll()
+                                   pane.UpdateDataControls(False)
+                               End Sub
         Application.Run(form)
     End Sub
 
