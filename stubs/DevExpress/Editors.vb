@@ -35,6 +35,10 @@ Namespace DevExpress.XtraEditors
 
         Private mToolTip As String
 
+        Public Sub New()
+            TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        End Sub
+
         Public Property ToolTip As String
             Get
                 Return mToolTip
