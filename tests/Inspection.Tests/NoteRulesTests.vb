@@ -29,4 +29,15 @@ Public Class NoteRulesTests
         Assert.Equal({"1. Break edges", "2. Deburr"}, merged.ValueString.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
 
+    <Fact>
+    Public Sub SavingTheOneRowOfANoteWithoutNumberKeepsTheNote()
+        Dim note = NewNote("", "Break edges")
+        Using dialog As New ExtNoteExplosionForm(note, Nothing)
+            dialog.Show()
+            CType(dialog.Controls.Find("btnAutoExplode", True).Single(), Button).PerformClick()
+            dialog.Close()
+            Assert.Same(note, dialog.Notes.Cast(Of ExtNote)().Single())
+        End Using
+    End Sub
+
 End Class

@@ -52,10 +52,12 @@ Public Class TaskPaneModelTests
     End Sub
 
     <Fact>
-    Public Sub DebugLogIsStartedInTheUserDataFolder()
-        Dim templates As New ExtProjectTemplateXML()
+    Public Sub DebugLogIsWrittenInTheUserDataFolder()
+        ExtDebugLogger.Instance.messageToLog("Vendor list loaded")
         Using log As New FileStream(Path.Combine(ExtCommonModule.GetUserAppDataFolder(), "Debug.log"), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            Assert.Contains("File created :::: ", New StreamReader(log).ReadToEnd())
+            Dim text = New StreamReader(log).ReadToEnd()
+            Assert.Contains("File created :::: ", text)
+            Assert.Contains("Vendor list loaded :::: ", text)
         End Using
     End Sub
 
