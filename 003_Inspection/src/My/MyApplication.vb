@@ -1,11 +1,8 @@
+' Part 003's code sits in Namespace Inspection, where "My" names the referenced template editor's
+' Inspection.My namespace; this module hands that code the part's own My.Application.
 Namespace Inspection.My
-    ''' <summary>
-    ''' Inside Namespace Inspection, "My" finds Inspection.My (this part's resources and the
-    ''' referenced template editor's), so My.Application is handed on here from the project's own
-    ''' global My.
-    ''' </summary>
-    <Global.Microsoft.VisualBasic.HideModuleName()>
-    Friend Module MyApplicationModule
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
+    Friend Module MyApplicationAccess
         Friend ReadOnly Property Application As Global.My.MyApplication
             Get
                 Return Global.My.MyProject.Application
