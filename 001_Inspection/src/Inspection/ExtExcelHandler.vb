@@ -331,7 +331,7 @@ Namespace Inspection
 					For index As Integer = 0 To cellRange.Count - 1
 						Dim numberFormatString As String = "0" & System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
 
-						If cellRange(index + 1, 1) IsNot Nothing Then
+						If cellRange.Columns.Count = 1 Then
 							Dim value = CStr(values(index, 0))
 
 							If IsNumeric(value) Then
@@ -346,7 +346,7 @@ Namespace Inspection
 								cellRange(index + 1, 1).NumberFormat = numberFormatString
 							End If
 
-						ElseIf cellRange(1, index + 1) IsNot Nothing Then
+						ElseIf cellRange.Rows.Count = 1 Then
 							Dim value = CStr(values(0, index))
 
 							If IsNumeric(value) Then
