@@ -8,6 +8,8 @@ Module EditorModule
 
     <STAThread>
     Public Sub Main(args As String())
+        ' Loads the Excel stand-in, whose class CreateObject("Excel.Application") finds by its ProgId.
+        Dim excelApplication As Type = GetType(Microsoft.Office.Interop.Excel.Application)
         Application.EnableVisualStyles()
         Application.Run(New frm_xPathEditor(args))
     End Sub
