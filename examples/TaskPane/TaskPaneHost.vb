@@ -40,6 +40,9 @@ Module TaskPaneHost
                                    pane.TreeList.ExpandAll()
                                    pane.UpdateDataControls(False)
                                End Sub
+        ' As in the CAD host, rows split or merged by the pane are numbered again with the document
+        ' handed back, and the row the pane names is selected.
+        AddHandler pane.RowsChanged, Sub(ByRef sender As XCTUserControl, activeNodeId As Integer) sender.MoveItem(drawing, activeNodeId)
         Application.Run(form)
     End Sub
 
@@ -58,7 +61,7 @@ Module TaskPaneHost
             Dim fields() As String = line.Split("|"c).Select(Function(f) f.Trim()).ToArray()
             If fields.Length < 4 Then Throw New FormatException("sheet | view | kind | value expected: " & line)
             Dim sheetName As String = fields(0), viewName As String = fields(1), kind As String = fields(2)
-            Dim text As String = String.Join("|", fields.Skip(3)).Replace("\n", vbCrLf)
+            Dim text As String = String.Join("|", fields.Skip(3)).Replace("\n", vbLf)
 
             If Not sheets.ContainsKey(sheetName) Then
                 sheets(sheetName) = New ExtSheet(drawing, sheetName, NewId(), sheets.Count)

@@ -269,7 +269,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Event DoubleClick As EventHandler
 
         Protected Overrides Sub OnGridControlSet(grid As GridControl)
-            AddHandler grid.SelectionChanged, Sub(s, e) If mUpdating = 0 Then RaiseEvent SelectionChanged(Me, New DevExpress.Data.SelectionChangedEventArgs())
+            AddHandler grid.SelectionChanged, Sub(s, e) If mUpdating = 0 AndAlso Not ShowsDroppedRow() Then RaiseEvent SelectionChanged(Me, New DevExpress.Data.SelectionChangedEventArgs())
             AddHandler grid.CurrentCellChanged, Sub(s, e) If mUpdating = 0 Then RaiseEvent FocusedRowChanged(Me, EventArgs.Empty)
             AddHandler grid.RowValidating, AddressOf OnRowValidating
             AddHandler grid.CellFormatting, AddressOf OnCellFormatting
@@ -309,6 +309,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 grid.Columns.Add(gc)
             Next
         End Sub
+
+        ''' <summary>
+        ''' True while the grid still holds a row its bound list has dropped: DataGridView moves its
+        ''' selection before it removes the row, when row handles no longer match the list.
+        ''' </summary>
+        Private Function ShowsDroppedRow() As Boolean
+            Dim list As IList = TryCast(GridControl.DataSource, IList)
+            Return list IsNot Nothing AndAlso GridControl.Rows.Count > list.Count
+        End Function
 
         Private Function ColumnOf(index As Integer) As GridColumn
             If index < 0 Then Return Nothing

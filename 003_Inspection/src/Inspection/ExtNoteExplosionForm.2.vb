@@ -105,7 +105,8 @@ Partial Class ExtNoteExplosionForm
             mIgnoreEvents = False
             If Not String.IsNullOrEmpty(memoMainNote.Text) Then
                 Dim note As New ExtNote
-                note.ValueString = memoMainNote.Text
+                ' Back to LF: the split drops one character (the LF) before each item.
+                note.ValueString = memoMainNote.Text.Replace(vbCrLf, vbLf)
                 note.AttributeNumber = "1"
                 Dim rawNotes As ArrayList = ExtNoteProcessor.SplitNote(note, mSplitCriteria)
                 For i As Integer = 0 To rawNotes.Count - 1
