@@ -7,8 +7,8 @@
 Module TaskPaneHost
 
     Public Sub Main(ByVal args As String())
-        If args.Length <> 1 OrElse Not File.Exists(args(0)) Then
-            Console.Error.WriteLine("usage: TaskPane <annotation list file>")
+        If args.Length < 1 OrElse Not File.Exists(args(0)) OrElse args.Skip(1).Any(Function(a) Not a.Contains("=")) Then
+            Console.Error.WriteLine("usage: TaskPane <annotation list file> [Property=Value ...] [Sheet=StartNumber ...]")
             Environment.Exit(1)
         End If
 
@@ -27,6 +27,23 @@ Module TaskPaneHost
         pane.SetIsDrawingDoc(True)
         pane.EnableToolBarItems(True, True)
         Listen(pane)
+
+        ' The project's balloon settings, as the CAD host takes them from its project: Name=Value
+        ' for a pane property (StartNumber, Prefix, KeyPrefix, LockBalloons,
+        ' CreateBalloonForAllSheets), else a sheet's name and its start number (0 continues from
+        ' the sheet before); every sheet is listed, in drawing order.
+        Dim sheetStarts As New Dictionary(Of String, Integer)
+        For Each setting As String In args.Skip(1)
+            Dim pair() As String = setting.Split(New Char() {"="c}, 2)
+            If pane.GetType().GetProperty(pair(0)) IsNot Nothing Then
+                CallByName(pane, pair(0), CallType.Let, pair(1))
+            Else
+                sheetStarts(pair(0)) = CInt(pair(1))
+            End If
+        Next
+        For Each sheet As ExtSheet In drawing.Children.OfType(Of ExtSheet)()
+            pane.SheetNamesStartNumberList.Add(New KeyValuePair(Of String, Integer)(sheet.Name, If(sheetStarts.ContainsKey(sheet.Name), sheetStarts(sheet.Name), 0)))
+        Next
 
         Dim form As New Form()
         form.Text = "Task pane - " & Path.GetFileName(args(0))
@@ -136,6 +153,10 @@ Module TaskPaneHost
         AddHandler pane.UpdateSelectedCharactersticsBalloon, Sub(ByRef sender As XCTUserControl, ByRef items As BindingList(Of ExtDrariViaCharacteristic)) Report("UpdateSelectedCharactersticsBalloon", items.Count)
         AddHandler pane.DrawingSheetSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingSheetSelected", item)
         AddHandler pane.DrawingViewSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingViewSelected", item)
+        AddHandler pane.ItemAdded, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject) Report("ItemAdded", item.Name)
+        AddHandler pane.ItemDeleted, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject) Report("ItemDeleted", item.Name)
+        AddHandler pane.ItemNumberRetired, Sub(ByRef sender As XCTUserControl, number As Double) Report("ItemNumberRetired", number)
+        AddHandler pane.ItemNumberUnRetired, Sub(ByRef sender As XCTUserControl, number As Double) Report("ItemNumberUnRetired", number)
     End Sub
 
     Private Sub Report(ByVal name As String, ParamArray values() As Object)

@@ -82,6 +82,14 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
             MyBase.OnDataError(False, e)
         End Sub
+
+        ''' <summary>
+        ''' A right click leaves the selection as it is, as in Windows Forms' DataGridView, so the
+        ''' context menu acts on the selected rows; Mono's would select the row under the mouse.
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If e.Button <> MouseButtons.Right Then MyBase.OnMouseDown(e)
+        End Sub
     End Class
 End Namespace
 
