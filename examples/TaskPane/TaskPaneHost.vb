@@ -7,8 +7,8 @@
 Module TaskPaneHost
 
     Public Sub Main(ByVal args As String())
-        If args.Length <> 1 OrElse Not File.Exists(args(0)) Then
-            Console.Error.WriteLine("usage: TaskPane <annotation list file>")
+        If args.Length < 1 OrElse args.Length > 2 OrElse Not File.Exists(args(0)) OrElse (args.Length = 2 AndAlso args(1) <> "-autoextraction") Then
+            Console.Error.WriteLine("usage: TaskPane <annotation list file> [-autoextraction]")
             Environment.Exit(1)
         End If
 
@@ -25,6 +25,8 @@ Module TaskPaneHost
         pane.AQLs = {"0.65", "1.0", "2.5", "4.0"}
         pane.SheetNamesStartNumberList = New List(Of KeyValuePair(Of String, Integer))
         pane.SetIsDrawingDoc(True)
+        ' The host's automatic extraction setting; with it on, views are dragged in the sheet/view tree.
+        pane.AutoExtraction = args.Length = 2
         pane.EnableToolBarItems(True, True)
         Listen(pane)
 
@@ -132,6 +134,9 @@ Module TaskPaneHost
         AddHandler pane.DataChanged, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject, field As String) Report("DataChanged", field)
         AddHandler pane.UpdateSelectedCharactersticsBalloon, Sub(ByRef sender As XCTUserControl, ByRef items As BindingList(Of ExtDrariViaCharacteristic)) Report("UpdateSelectedCharactersticsBalloon", items.Count)
         AddHandler pane.DrawingSheetSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingSheetSelected", item)
+        AddHandler pane.RowMoved, Sub(ByRef state As Boolean) Report("RowMoved", state)
+        AddHandler pane.ItemMoved, Sub(ByRef sender As XCTUserControl, ByRef dataSource As Object, nodeToSelectId As Integer) Report("ItemMoved", nodeToSelectId)
+        AddHandler pane.ShowUserNotification, Sub(isReorderingViews As Boolean, isReorderingNotes As Boolean) Report("ShowUserNotification", isReorderingViews, isReorderingNotes)
         AddHandler pane.DrawingViewSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingViewSelected", item)
     End Sub
 

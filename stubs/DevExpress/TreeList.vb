@@ -208,6 +208,8 @@ Namespace DevExpress.XtraTreeList
                 Return mDataSource
             End Get
             Set(value As Object)
+                ' The same source again changes nothing, as a bound control's DataSource does.
+                If value Is mDataSource Then Return
                 mDataSource = value
                 RefreshDataSource()
             End Set

@@ -123,7 +123,7 @@ Partial Public Class XCTUserControl
         Dim currentCursorPosition As Point = Cursor.Position
 
         ' Mouse if moved outside the window
-        If currentCursorPosition.X < XtraTabPage2.Width Then
+        If currentCursorPosition.X < XtraTabPage2.RectangleToScreen(XtraTabPage2.ClientRectangle).Right Then
 
             ' Mouse moved inside the window
             Dim tempNode As TreeNode = TreeView1.SelectedNode

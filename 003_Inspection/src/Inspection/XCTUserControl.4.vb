@@ -421,7 +421,7 @@ Partial Public Class XCTUserControl
 
         mPropGrid.SelectedObject = characteristic
 
-        If TypeOf (Me.DataSource) Is ExtGTOL Then ' this is for the datum used for different places
+        If TypeOf (characteristic) Is ExtGTOL Then ' this is for the datum used for different places
             Me.memoEditValue.Appearance.Font = New Font("SOLIDWORKS GDT", 10.0, FontStyle.Regular)
         Else
             memoEditValue.Appearance.Font = New Font("SOLIDWORKS GDT", 10.0, FontStyle.Regular)
@@ -479,13 +479,13 @@ Partial Public Class XCTUserControl
 #Region "Grid Item Operations "
 
     Public Sub MoveItem(ByRef updatedDataSource As Object, ByVal nodeToSelectId As Integer)
-        ' SelectItem sets mInitialized to True in its own Finally, before this method's last line
+        ' SelectItemInTree sets mInitialized to True in its own Finally, before this method's last line
         ' runs.
         mInitialized = False
         mTreeList.DataSource = updatedDataSource
         UpdateDataControls(mLockBalloons, False)
         mTreeList.ExpandAll()
-        SelectItem(nodeToSelectId)
+        SelectItemInTree(nodeToSelectId)
         mInitialized = True
 
     End Sub
@@ -600,6 +600,7 @@ Partial Public Class XCTUserControl
                 End If
 
                 UpdateDataControls(mLockBalloons, False)
+                mTreeList.RefreshDataSource()
                 mTreeList.ExpandAll() 'Be sure to expand all to FIND the Node PArent
                 If dragNodeLCA IsNot Nothing Then
 
@@ -628,8 +629,8 @@ Partial Public Class XCTUserControl
                     End If
 
                 End If
-                ' nodeToSelectId stays 0 when no node was found, so the first row is selected.
-                SelectItem(nodeToSelectId)
+                ' nodeToSelectId stays 0 when no node was found, so the first node is focused.
+                SelectItemInTree(nodeToSelectId)
 
                 ' Only reached when no exception was thrown, so True means the data was
                 ' restructured and the controls were rebuilt.

@@ -311,7 +311,7 @@ Namespace Inspection
 
             If mInitialized Then
                 If e.Node IsNot Nothing Then
-                    CAD = SelectItem(e.Node.Id, False)
+                    CAD = SelectItemInTree(e.Node.Id)
 
                     RaiseEvent ItemSelected(Me, CAD, e.Node.Id, False, False, False)
                 End If
