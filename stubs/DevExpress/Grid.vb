@@ -66,10 +66,47 @@ Namespace DevExpress.XtraGrid
             End Set
         End Property
 
+        Private mList As Object
+
+        ''' <summary>
+        ''' The bound list. The grid is bound to it through a TypedBindingSource, so the columns keep
+        ''' their properties whatever type the first row has.
+        ''' </summary>
+        Public Shadows Property DataSource As Object
+            Get
+                Return mList
+            End Get
+            Set(value As Object)
+                mList = value
+                MyBase.DataSource = If(TypeOf value Is IList, New TypedBindingSource(CType(value, IList)), value)
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Describes the rows by the list's item type. (Mono's binding describes them by the first row's
+        ''' type, and a grid column keeps the index of its property, so a row of another type moved to
+        ''' the top would show other properties in the columns.)
+        ''' </summary>
+        Private Class TypedBindingSource
+            Inherits BindingSource
+
+            Private ReadOnly mItemType As Type
+
+            Public Sub New(list As IList)
+                MyBase.New(list, Nothing)
+                mItemType = list.GetType().GetProperty("Item", {GetType(Integer)})?.PropertyType
+            End Sub
+
+            Public Overrides Function GetItemProperties(listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection
+                If mItemType Is Nothing OrElse mItemType Is GetType(Object) OrElse (listAccessors IsNot Nothing AndAlso listAccessors.Length > 0) Then Return MyBase.GetItemProperties(listAccessors)
+                Return TypeDescriptor.GetProperties(mItemType)
+            End Function
+        End Class
+
         ''' <summary>Shows the bound list again after its items changed.</summary>
         Public Sub RefreshDataSource()
-            Dim cm As CurrencyManager = TryCast(BindingContext?(DataSource), CurrencyManager)
-            If DataSource IsNot Nothing AndAlso cm IsNot Nothing Then cm.Refresh()
+            Dim cm As CurrencyManager = TryCast(BindingContext?(MyBase.DataSource), CurrencyManager)
+            If MyBase.DataSource IsNot Nothing AndAlso cm IsNot Nothing Then cm.Refresh()
             Invalidate()
         End Sub
 

@@ -18,11 +18,12 @@ Public Class TaskPaneDragTests
             AddHandler pane.UpdateSelectedCharactersticsBalloon, Sub(ByRef sender As XCTUserControl, ByRef items As BindingList(Of ExtDrariViaCharacteristic)) raised.Add("UpdateSelectedCharactersticsBalloon " & items.Count)
             AddHandler pane.RowMoved, Sub(ByRef state As Boolean) raised.Add("RowMoved")
 
-            pane.SelectItem(0)
-            CallPrivate(pane, "MoveRow", 0, 2)
+            pane.SelectItem(2)
+            CallPrivate(pane, "MoveRow", 2, 0)
 
-            Assert.Equal({"12.7", "DEBURR", "25.4", "8.0"}, Rows(pane).Select(Function(c) c.ValueString))
+            Assert.Equal({"DEBURR", "25.4", "12.7", "8.0"}, Rows(pane).Select(Function(c) c.ValueString))
             Assert.Equal({"1", "2", "3", "4"}, Rows(pane).Select(Function(c) c.BalloonNumber))
+            Assert.Equal({"1", "Sheet1", "N/A", "Note", "DEBURR"}, pane.gridCtrlCharacteristics.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.FormattedValue)))
             Assert.Equal({"UpdateSelectedCharactersticsBalloon 3", "RowMoved"}, raised)
         End Using
     End Sub
