@@ -30,8 +30,8 @@ Module TaskPaneHost
 
         ' The project's balloon settings, as the CAD host takes them from its project: Name=Value
         ' for a pane property (StartNumber, Prefix, KeyPrefix, LockBalloons,
-        ' CreateBalloonForAllSheets), else a sheet's name and its start number (0 continues from
-        ' the sheet before); every sheet is listed, in drawing order.
+        ' CreateBalloonForAllSheets, AutoExtraction), else a sheet's name and its start number (0
+        ' continues from the sheet before); every sheet is listed, in drawing order.
         Dim sheetStarts As New Dictionary(Of String, Integer)
         For Each setting As String In args.Skip(1)
             Dim pair() As String = setting.Split(New Char() {"="c}, 2)
@@ -152,6 +152,9 @@ Module TaskPaneHost
         AddHandler pane.DataChanged, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject, field As String) Report("DataChanged", field)
         AddHandler pane.UpdateSelectedCharactersticsBalloon, Sub(ByRef sender As XCTUserControl, ByRef items As BindingList(Of ExtDrariViaCharacteristic)) Report("UpdateSelectedCharactersticsBalloon", items.Count)
         AddHandler pane.DrawingSheetSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingSheetSelected", item)
+        AddHandler pane.RowMoved, Sub(ByRef state As Boolean) Report("RowMoved", state)
+        AddHandler pane.ItemMoved, Sub(ByRef sender As XCTUserControl, ByRef dataSource As Object, nodeToSelectId As Integer) Report("ItemMoved", nodeToSelectId)
+        AddHandler pane.ShowUserNotification, Sub(isReorderingViews As Boolean, isReorderingNotes As Boolean) Report("ShowUserNotification", isReorderingViews, isReorderingNotes)
         AddHandler pane.DrawingViewSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingViewSelected", item)
         AddHandler pane.ItemAdded, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject) Report("ItemAdded", item.Name)
         AddHandler pane.ItemDeleted, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject) Report("ItemDeleted", item.Name)
