@@ -58,6 +58,11 @@ Module TaskPaneHost
             Dim fields() As String = line.Split("|"c).Select(Function(f) f.Trim()).ToArray()
             If fields.Length < 4 Then Throw New FormatException("sheet | view | kind | value expected: " & line)
             Dim sheetName As String = fields(0), viewName As String = fields(1), kind As String = fields(2)
+            ' "Dimension (new)" or "Dimension (missing)": what a second extraction found.
+            Dim state As ExtCADObjectState = ExtCADObjectState.Selected
+            If kind.EndsWith("(new)") Then state = ExtCADObjectState.NewlyDetected
+            If kind.EndsWith("(missing)") Then state = ExtCADObjectState.Missing
+            kind = kind.Split("("c)(0).Trim()
             Dim text As String = String.Join("|", fields.Skip(3)).Replace("\n", vbCrLf)
 
             If Not sheets.ContainsKey(sheetName) Then
@@ -101,6 +106,7 @@ Module TaskPaneHost
             characteristic.SheetIndex = sheet.SheetIndex
             characteristic.ViewIndex = If(viewName = "", -1, CType(owner, ExtView).ViewIndex)
             characteristic.View = viewName
+            If state <> ExtCADObjectState.Selected Then characteristic.State = state
             annotation.AddChild(characteristic)
         Next
         Return drawing
@@ -130,6 +136,11 @@ Module TaskPaneHost
         AddHandler pane.ShowHelp, Sub() Report("ShowHelp")
         AddHandler pane.ItemSelected, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject, nodeID As Integer, zoom As Boolean, multi As Boolean, viewActivated As Boolean) Report("ItemSelected", If(item Is Nothing, "", item.Name), nodeID)
         AddHandler pane.DataChanged, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject, field As String) Report("DataChanged", field)
+        AddHandler pane.ItemUpdated, Sub(ByRef sender As XCTUserControl, ByRef item As ExtCADObject) Report("ItemUpdated", item.Name)
+        AddHandler pane.InspectionMethodsChanged, Sub(ByRef sender As XCTUserControl) Report("InspectionMethodsChanged", String.Join(",", sender.Methods))
+        AddHandler pane.ProcessesChanged, Sub(ByRef sender As XCTUserControl) Report("ProcessesChanged", String.Join(",", sender.Processes))
+        AddHandler pane.OnReorderByViewClick, Sub() Report("OnReorderByViewClick")
+        AddHandler pane.OnRestoreOrderClick, Sub() Report("OnRestoreOrderClick")
         AddHandler pane.UpdateSelectedCharactersticsBalloon, Sub(ByRef sender As XCTUserControl, ByRef items As BindingList(Of ExtDrariViaCharacteristic)) Report("UpdateSelectedCharactersticsBalloon", items.Count)
         AddHandler pane.DrawingSheetSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingSheetSelected", item)
         AddHandler pane.DrawingViewSelected, Sub(ByRef sender As XCTUserControl, ByRef item As String, zoom As Boolean, multi As Boolean) Report("DrawingViewSelected", item)

@@ -82,6 +82,28 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
             MyBase.OnDataError(False, e)
         End Sub
+
+        ''' <summary>A right click leaves focus and selection as they are (Mono's grid moves them on any button).</summary>
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Dim view As GridView = TryCast(mMainView, GridView)
+            If e.Button <> MouseButtons.Right OrElse view Is Nothing OrElse CurrentCell Is Nothing Then
+                MyBase.OnMouseDown(e)
+                Return
+            End If
+            Dim selected As Integer() = view.GetSelectedRows()
+            Dim focused As DataGridViewCell = CurrentCell
+            view.BeginUpdate()
+            Try
+                MyBase.OnMouseDown(e)
+                If CurrentCell IsNot focused Then CurrentCell = focused
+                ClearSelection()
+                For Each h As Integer In selected
+                    view.SelectRow(h)
+                Next
+            Finally
+                view.EndUpdate()
+            End Try
+        End Sub
     End Class
 End Namespace
 

@@ -15,6 +15,7 @@ Namespace DevExpress.XtraVerticalGrid
         Private mSelectedObject As Object
         Private mUpdating As Integer
         Private mFilling As Boolean
+        Private mChanging As DataGridViewCell
 
         Public Event CellValueChanging(sender As Object, e As CellValueChangedEventArgs)
         Public Event CellValueChanged(sender As Object, e As CellValueChangedEventArgs)
@@ -81,28 +82,36 @@ Namespace DevExpress.XtraVerticalGrid
             If mFilling Then Return
             mFilling = True
             Try
-                MyBase.Rows.Clear()
-                For Each row As EditorRow In Rows
-                    If Not row.Visible Then Continue For
-                    Dim index As Integer = MyBase.Rows.Add()
-                    Dim line As DataGridViewRow = MyBase.Rows(index)
-                    line.Tag = row
+                ' The lines stay while the same rows show, so a refresh during an edit (the edited
+                ' object's PropertyChanged, a new selection) leaves the cell being edited in place.
+                Dim shown As List(Of EditorRow) = Rows.Where(Function(r) r.Visible).ToList()
+                If Not shown.SequenceEqual(MyBase.Rows.Cast(Of DataGridViewRow)().Select(Function(l) TryCast(l.Tag, EditorRow))) Then
+                    MyBase.Rows.Clear()
+                    For Each row As EditorRow In shown
+                        Dim line As DataGridViewRow = MyBase.Rows(MyBase.Rows.Add())
+                        line.Tag = row
+                        If TypeOf row.Properties.RowEdit Is RepositoryItemCheckEdit Then
+                            line.Cells(1) = New DataGridViewCheckBoxCell()
+                        ElseIf TypeOf row.Properties.RowEdit Is RepositoryItemComboBox Then
+                            line.Cells(1) = New DataGridViewComboBoxCell With {.FlatStyle = FlatStyle.Flat}
+                        End If
+                    Next
+                End If
+                For Each line As DataGridViewRow In MyBase.Rows
+                    Dim row As EditorRow = CType(line.Tag, EditorRow)
                     line.Cells(0).Value = row.Properties.Caption
                     Dim edit As RepositoryItem = row.Properties.RowEdit
-                    If TypeOf edit Is RepositoryItemCheckEdit Then
-                        line.Cells(1) = New DataGridViewCheckBoxCell()
-                    ElseIf TypeOf edit Is RepositoryItemComboBox Then
-                        Dim combo As New DataGridViewComboBoxCell With {.FlatStyle = FlatStyle.Flat}
+                    Dim current As Object = ReadValue(row)
+                    Dim combo As DataGridViewComboBoxCell = TryCast(line.Cells(1), DataGridViewComboBoxCell)
+                    If combo IsNot Nothing Then
                         For Each item As Object In CType(edit, RepositoryItemComboBox).Items
-                            combo.Items.Add(item)
+                            If Not combo.Items.Contains(item) Then combo.Items.Add(item)
                         Next
-                        Dim current As Object = ReadValue(row)
                         If current IsNot Nothing AndAlso Not combo.Items.Contains(current) Then combo.Items.Add(current)
-                        line.Cells(1) = combo
                     End If
-                    line.Cells(1).Value = ReadValue(row)
-                    line.Cells(1).ReadOnly = row.Properties.ReadOnly OrElse mSelectedObject Is Nothing
-                    If edit IsNot Nothing AndAlso edit.ReadOnly Then line.Cells(1).ReadOnly = True
+                    If line.Cells(1) IsNot mChanging AndAlso Not Equals(line.Cells(1).Value, current) Then line.Cells(1).Value = current
+                    Dim [readOnly] As Boolean = row.Properties.ReadOnly OrElse mSelectedObject Is Nothing OrElse (edit IsNot Nothing AndAlso edit.ReadOnly)
+                    If line.Cells(1).ReadOnly <> [readOnly] Then line.Cells(1).ReadOnly = [readOnly]
                     If edit IsNot Nothing AndAlso edit.Appearance.Font IsNot Nothing Then line.Cells(1).Style.Font = edit.Appearance.Font
                 Next
             Finally
@@ -139,6 +148,12 @@ Namespace DevExpress.XtraVerticalGrid
             If IsCurrentCellDirty AndAlso Not TypeOf CurrentCell Is DataGridViewTextBoxCell Then CommitEdit(DataGridViewDataErrorContexts.Commit)
         End Sub
 
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            ' Mono's check box cell toggles without marking the cell dirty; ending the edit here, the click commits.
+            If TypeOf CurrentCell Is DataGridViewCheckBoxCell AndAlso IsCurrentCellInEditMode Then EndEdit()
+        End Sub
+
         ''' <summary>A committed edit is written to the selected object's property, then CellValueChanged is raised.</summary>
         Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
@@ -147,7 +162,13 @@ Namespace DevExpress.XtraVerticalGrid
             If row Is Nothing Then Return
             Dim value As Object = MyBase.Rows(e.RowIndex).Cells(1).Value
             Dim args As New CellValueChangedEventArgs(row, value)
-            RaiseEvent CellValueChanging(Me, args)
+            ' While CellValueChanging runs the object still holds the old value; a refresh leaves this cell alone.
+            mChanging = MyBase.Rows(e.RowIndex).Cells(1)
+            Try
+                RaiseEvent CellValueChanging(Me, args)
+            Finally
+                mChanging = Nothing
+            End Try
             Dim prop As PropertyInfo = FindProperty(row)
             If prop IsNot Nothing AndAlso prop.CanWrite Then
                 Try
@@ -173,6 +194,20 @@ Namespace DevExpress.XtraVerticalGrid
                 RemoveHandler e.Control.KeyPress, AddressOf edit.RaiseKeyPress
                 AddHandler e.Control.KeyPress, AddressOf edit.RaiseKeyPress
             End If
+            ' A combo box takes typed text as well, unless its TextEditStyle (0: standard) says otherwise.
+            Dim box As ComboBox = TryCast(e.Control, ComboBox)
+            If box IsNot Nothing AndAlso TypeOf edit Is RepositoryItemComboBox AndAlso CType(edit, RepositoryItemComboBox).TextEditStyle = 0 Then box.DropDownStyle = ComboBoxStyle.DropDown
+        End Sub
+
+        ''' <summary>Text typed into a combo box cell becomes its value, joining the cell's list.</summary>
+        Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
+            Dim combo As DataGridViewComboBoxCell = TryCast(MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewComboBoxCell)
+            Dim text As String = Convert.ToString(e.FormattedValue)
+            If combo IsNot Nothing AndAlso text <> "" AndAlso Not combo.Items.Contains(text) Then
+                combo.Items.Add(text)
+                combo.Value = text
+            End If
+            MyBase.OnCellValidating(e)
         End Sub
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)

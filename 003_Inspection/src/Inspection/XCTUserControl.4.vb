@@ -421,7 +421,7 @@ Partial Public Class XCTUserControl
 
         mPropGrid.SelectedObject = characteristic
 
-        If TypeOf (Me.DataSource) Is ExtGTOL Then ' this is for the datum used for different places
+        If TypeOf (characteristic) Is ExtGTOL Then ' this is for the datum used for different places
             Me.memoEditValue.Appearance.Font = New Font("SOLIDWORKS GDT", 10.0, FontStyle.Regular)
         Else
             memoEditValue.Appearance.Font = New Font("SOLIDWORKS GDT", 10.0, FontStyle.Regular)

@@ -96,6 +96,7 @@ Partial Public Class XCTUserControl
                     ValueChanged(_ixChar, ExtAttribute_e.Key, e.Value)
                 ElseIf e.Row.Equals(rowReference) Then
                     _ixChar = TryCast(gridViewCharacteristics.GetRow(row), ExtDrariViaCharacteristic)
+                    ValueChanged(_ixChar, ExtAttribute_e.Reference, e.Value)
                 ElseIf e.Row.Equals(rowQty) Then
                     _ixChar = TryCast(gridViewCharacteristics.GetRow(row), ExtDrariViaCharacteristic)
                     ValueChanged(_ixChar, ExtAttribute_e.Quantity, e.Value)
