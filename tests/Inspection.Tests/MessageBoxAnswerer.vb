@@ -1,3 +1,7 @@
+' Windows Forms under Mono shares one message loop and one list of open forms: the tests run one
+' at a time, so that no test answers another's message boxes.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Answers the message boxes that an action shows on this thread, as a user closing them would, and
 ''' keeps their texts. A Windows Forms timer ticks inside the message box's own modal loop.
