@@ -282,14 +282,30 @@ Namespace DevExpress.XtraTreeList
                 If value IsNot Nothing AndAlso value.ToString() <> "" Then texts.Add(value.ToString())
                 RaiseEvent NodeCellStyle(Me, New GetCustomNodeCellStyleEventArgs(node, col, appearance))
             Next
-            node.Text = If(texts.Count > 0 OrElse Columns.Count > 0, String.Join("  ", texts), Convert.ToString(node.Record))
-            node.BackColor = appearance.BackColor
-            node.ForeColor = appearance.ForeColor
-            If appearance.Font IsNot Nothing Then node.NodeFont = appearance.Font
+            Dim text As String = If(texts.Count > 0 OrElse Columns.Count > 0, String.Join("  ", texts), Convert.ToString(node.Record))
+            ' Only what changed is set: each change repaints the tree.
+            If node.Text <> text Then node.Text = text
+            If node.BackColor <> appearance.BackColor Then node.BackColor = appearance.BackColor
+            If node.ForeColor <> appearance.ForeColor Then node.ForeColor = appearance.ForeColor
+            If appearance.Font IsNot Nothing AndAlso Not appearance.Font.Equals(node.NodeFont) Then node.NodeFont = appearance.Font
             Dim imageArgs As New GetSelectImageEventArgs(node)
             RaiseEvent GetSelectImage(Me, imageArgs)
-            node.ImageIndex = imageArgs.NodeImageIndex
-            node.SelectedImageIndex = imageArgs.NodeImageIndex
+            If node.ImageIndex <> imageArgs.NodeImageIndex Then node.ImageIndex = imageArgs.NodeImageIndex
+            If node.SelectedImageIndex <> imageArgs.NodeImageIndex Then node.SelectedImageIndex = imageArgs.NodeImageIndex
+        End Sub
+
+        ''' <summary>
+        ''' Before each paint the nodes take their records' current values and styles, as a virtual
+        ''' tree reads them when it draws.
+        ''' </summary>
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If m.Msg = &HF Then
+                FindNode(Nodes, Function(n)
+                                    UpdateNode(n)
+                                    Return False
+                                End Function)
+            End If
+            MyBase.WndProc(m)
         End Sub
 
         Public Function GetNodeValue(node As TreeListNode, column As Object) As Object
