@@ -120,10 +120,14 @@ Namespace DevExpress.XtraGrid
             MyBase.OnDataError(False, e)
         End Sub
 
-        ''' <summary>A right click leaves focus and selection as they are (Mono's grid moves them on any button).</summary>
+        ''' <summary>
+        ''' A right click leaves focus and selection as they are (Mono's grid moves them on any button);
+        ''' a Ctrl+click adds the row to the selection or takes it out (Mono's grid clears it).
+        ''' </summary>
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim view As GridView = TryCast(mMainView, GridView)
-            If e.Button <> MouseButtons.Right OrElse view Is Nothing OrElse CurrentCell Is Nothing Then
+            Dim toggle As Boolean = e.Button = MouseButtons.Left AndAlso MultiSelect AndAlso (ModifierKeys And Keys.Control) = Keys.Control
+            If (e.Button <> MouseButtons.Right AndAlso Not toggle) OrElse view Is Nothing OrElse CurrentCell Is Nothing Then
                 MyBase.OnMouseDown(e)
                 Return
             End If
@@ -132,7 +136,7 @@ Namespace DevExpress.XtraGrid
             view.BeginUpdate()
             Try
                 MyBase.OnMouseDown(e)
-                If CurrentCell IsNot focused Then CurrentCell = focused
+                If CurrentCell IsNot focused AndAlso Not toggle Then CurrentCell = focused
                 ClearSelection()
                 For Each h As Integer In selected
                     view.SelectRow(h)
@@ -140,6 +144,8 @@ Namespace DevExpress.XtraGrid
             Finally
                 view.EndUpdate()
             End Try
+            Dim clicked As Integer = HitTest(e.X, e.Y).RowIndex
+            If toggle AndAlso clicked >= 0 Then Rows(clicked).Selected = Not selected.Contains(clicked)
         End Sub
     End Class
 End Namespace
