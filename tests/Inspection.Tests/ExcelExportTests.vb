@@ -78,6 +78,7 @@ Public Class ExcelExportTests
                                 report.Cell("A4").Value = Attribute & "@value"
                                 report.Cell("B4").Value = Attribute & "@dim_lower_limit"
                                 report.Cell("B4").Style.NumberFormat.Format = "0.00"
+                                report.Cell("C5").Value = Attribute & "@balloonNumber_HZ"
                                 report.Cell("A9").Value = "Footer"
                                 book.DefinedNames.Add("IXFooterRow", report.Range("A9:B9"))
                             End Sub)
@@ -90,7 +91,9 @@ Public Class ExcelExportTests
             Assert.Equal(4.9, report.Cell("B5").GetDouble())
             Assert.Equal("SOLIDWORKS GDT", report.Cell("A5").Style.Font.FontName)
             Assert.NotEqual("SOLIDWORKS GDT", report.Cell("A6").Style.Font.FontName)
-            Assert.Equal("Footer", report.Cell("A7").GetString())
+            ' The _HZ list pushed down to row 7 writes that row alone, so the footer follows it.
+            Assert.Equal({"1", "2", "3"}, {report.Cell("C7").GetString(), report.Cell("D7").GetString(), report.Cell("E7").GetString()})
+            Assert.Equal("Footer", report.Cell("A8").GetString())
         End Using
     End Sub
 

@@ -102,7 +102,7 @@ Namespace Inspection
 			If nodelist.Count > 0 Then
 				Dim firstCellColumnNr As Integer = range.Column
 				Dim firstCellRowNr As Integer = range.Row
-				Dim lastCellRowNr As Integer = firstCellRowNr + nodelist.Count - 1
+				Dim lastCellRowNr As Integer = If(id.EndsWith("_HZ"), firstCellRowNr, firstCellRowNr + nodelist.Count - 1)
 				'ignore this process if result is horizontal
 				If nodelist.Count > 1 AndAlso Not (id.EndsWith("_HZ")) Then
 					Dim extramts = nodelist.Count - 1
