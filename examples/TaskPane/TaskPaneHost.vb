@@ -58,8 +58,14 @@ Module TaskPaneHost
                                    pane.UpdateDataControls(False)
                                End Sub
         ' As in the CAD host, rows split or merged by the pane are numbered again with the document
-        ' handed back, and the row the pane names is selected.
-        AddHandler pane.RowsChanged, Sub(ByRef sender As XCTUserControl, activeNodeId As Integer) sender.MoveItem(drawing, activeNodeId)
+        ' handed back, the tree reads it anew, and the row the pane names is selected.
+        AddHandler pane.RowsChanged, Sub(ByRef sender As XCTUserControl, activeNodeId As Integer)
+                                         sender.TreeList.RefreshDataSource()
+                                         sender.MoveItem(drawing, activeNodeId)
+                                     End Sub
+        ' As in the CAD host, the document is taken back from the pane when a row moved: reading
+        ' DataSource writes the rows' new order into it.
+        AddHandler pane.RowMoved, Sub(ByRef state As Boolean) drawing = CType(pane.DataSource, ExtCADDrawing)
         Application.Run(form)
     End Sub
 

@@ -191,6 +191,40 @@ Public Class TaskPaneNumberingTests
     End Sub
 
     <Fact>
+    Public Sub SplitSelectsTheSplitRowAndShowsItInThePropertyGrid()
+        Using form As New Form(), pane As New XCTUserControl()
+            Dim drawing = NewDrawing()
+            AddHandler pane.RowsChanged, Sub(ByRef sender As XCTUserControl, activeNodeId As Integer) sender.MoveItem(drawing, activeNodeId)
+            Show(form, pane, drawing)
+            Rows(pane)(3).AttributeOccurrences = 2
+
+            MenuClick(pane, pane.contextMenuItemQtySplit, 3)
+
+            Assert.Equal(3, pane.gridViewCharacteristics.FocusedRowHandle)
+            Assert.Same(Rows(pane)(3), pane.PropertyGrid.SelectedObject)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SplitAfterADragKeepsTheDraggedOrder()
+        Using form As New Form(), pane As New XCTUserControl()
+            Dim drawing = NewDrawing()
+            AddHandler pane.RowsChanged, Sub(ByRef sender As XCTUserControl, activeNodeId As Integer) sender.MoveItem(drawing, activeNodeId)
+            ' The host takes the document back when a row moved, as the example host does.
+            AddHandler pane.RowMoved, Sub(ByRef state As Boolean) drawing = CType(pane.DataSource, ExtCADDrawing)
+            Show(form, pane, drawing)
+            Rows(pane)(1).AttributeOccurrences = 2
+            pane.SelectItem(3)
+            GetType(XCTUserControl).GetMethod("MoveRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pane, {3, 0})
+
+            MenuClick(pane, pane.contextMenuItemQtySplit, 2)
+
+            Assert.Equal({"8.0", "25.4", "12.7", "12.7", "DEBURR"}, Rows(pane).Select(Function(c) c.ValueString))
+            Assert.Equal({"1", "2", "3.1", "3.2", "4"}, Numbers(pane))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SplitIsOfferedForAQuantityAboveOneAndMergeOnlyForAWholeUnlockedSplit()
         Using form As New Form(), pane As New XCTUserControl()
             Dim drawing = NewDrawing()

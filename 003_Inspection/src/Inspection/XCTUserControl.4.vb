@@ -479,13 +479,13 @@ Partial Public Class XCTUserControl
 #Region "Grid Item Operations "
 
     Public Sub MoveItem(ByRef updatedDataSource As Object, ByVal nodeToSelectId As Integer)
-        ' SelectItemInTree sets mInitialized to True in its own Finally, before this method's last line
+        ' SelectItem sets mInitialized to True in its own Finally, before this method's last line
         ' runs.
         mInitialized = False
         mTreeList.DataSource = updatedDataSource
         UpdateDataControls(mLockBalloons, False)
         mTreeList.ExpandAll()
-        SelectItemInTree(nodeToSelectId)
+        SelectItem(nodeToSelectId)
         mInitialized = True
 
     End Sub
