@@ -200,7 +200,8 @@ Public Class ExtExcelHandler
 
     ''' <summary>
     ''' Goto switches the active sheet. A name counts only if it points into the requested sheet.
-    ''' Any error gives Nothing, which means no footer and no trimming.
+    ''' A name that cannot be reached is skipped; any other error gives Nothing, which means no
+    ''' footer and no trimming.
     ''' </summary>
     Private Function GetIXFooterRow(ByRef sheet As Excel.Worksheet) As Excel.Range
         Dim footerRow As Excel.Range = Nothing
@@ -211,12 +212,16 @@ Public Class ExtExcelHandler
                 For Each fname As Excel.Name In names
                     Dim theName As String = fname.Name
                     If theName.Contains("IXFooterRow") Then
-                        myXL.Application.Goto(theName, False)
-                        Dim w As Excel.Window = myXL.Application.ActiveWindow
-                        If CType(myXL.ActiveSheet, Excel.Worksheet).Equals(sheet) Then
-                            footerRow = w.RangeSelection
-                            Exit For
-                        End If
+                        Try
+                            myXL.Application.Goto(theName, False)
+                            Dim w As Excel.Window = myXL.Application.ActiveWindow
+                            If CType(myXL.ActiveSheet, Excel.Worksheet).Equals(sheet) Then
+                                footerRow = w.RangeSelection
+                                Exit For
+                            End If
+                        Catch exName As Exception
+                            'skip this name
+                        End Try
                     End If
                 Next
             End If
@@ -229,6 +234,7 @@ Public Class ExtExcelHandler
 
     Private Sub PopulateCells(ByRef xmldoc As System.Xml.XmlDocument, ByRef sheet As Excel.Worksheet)
         Dim firstResultAddress As String = ""
+        rowsProcessed.Clear()
         Dim lastRow As Integer = 0
         Dim footerRow As Excel.Range = GetIXFooterRow(sheet)
         Dim footerRowNumber As Integer = -1
@@ -324,7 +330,7 @@ Public Class ExtExcelHandler
         If nodelist.Count > 0 Then
             Dim firstCellColumnNr As Integer = range.Column
             Dim firstCellRowNr As Integer = range.Row
-            Dim lastCellRowNr As Integer = firstCellRowNr + nodelist.Count - 1
+            Dim lastCellRowNr As Integer = If(id.EndsWith("_HZ"), firstCellRowNr, firstCellRowNr + nodelist.Count - 1)
             'ignore this process if result is horizontal
             If nodelist.Count > 1 AndAlso Not (id.EndsWith("_HZ")) Then
                 Dim extramts = nodelist.Count - 1
