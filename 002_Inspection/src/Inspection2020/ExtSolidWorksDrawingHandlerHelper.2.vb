@@ -95,15 +95,15 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
                         CType(Dimension, ExtDrariViaCharacteristic).MinusTolValueStr = "-" & tolTxt
                         CType(Dimension, ExtDrariViaCharacteristic).PlusTolValueStr = tolTxt
                         ' The rounding digits come from the text length, so "0.05" (length 4)
-                        ' rounds to 5 decimals and "5" rounds to 1. A text longer than 14
-                        ' characters with a separator makes Math.Round throw, because it accepts
-                        ' at most 15 digits.
+                        ' rounds to 5 decimals, and "5" rounds to the dimension precision when
+                        ' that is larger than 1. The digit count is capped at 15, the most
+                        ' Math.Round accepts.
                         If tolTxt.Contains(DECIMALSEPARATOR) Then
-                            Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, tolTxt.Length + 1, MidpointRounding.AwayFromZero)
-                            Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, tolTxt.Length + 1, MidpointRounding.AwayFromZero)
+                            Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, Math.Min(tolTxt.Length + 1, 15), MidpointRounding.AwayFromZero)
+                            Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, Math.Min(tolTxt.Length + 1, 15), MidpointRounding.AwayFromZero)
                         Else
-                            Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, tolTxt.Length, MidpointRounding.AwayFromZero)
-                            Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, tolTxt.Length, MidpointRounding.AwayFromZero)
+                            Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, Math.Max(tolTxt.Length, Dimension.Precision), MidpointRounding.AwayFromZero)
+                            Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, Math.Max(tolTxt.Length, Dimension.Precision), MidpointRounding.AwayFromZero)
                         End If
 
                         If Dimension.IsFractional Then
@@ -139,11 +139,11 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
                             ' Same digit rule as for the prefix: text length plus one when a
                             ' decimal separator is present.
                             If tolTxt.Contains(DECIMALSEPARATOR) Then
-                                Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, tolTxt.Length + 1, MidpointRounding.AwayFromZero)
-                                Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, tolTxt.Length + 1, MidpointRounding.AwayFromZero)
+                                Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, Math.Min(tolTxt.Length + 1, 15), MidpointRounding.AwayFromZero)
+                                Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, Math.Min(tolTxt.Length + 1, 15), MidpointRounding.AwayFromZero)
                             Else
-                                Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, tolTxt.Length, MidpointRounding.AwayFromZero)
-                                Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, tolTxt.Length, MidpointRounding.AwayFromZero)
+                                Dimension.DimLowerLimit = Math.Round(Dimension.Value + Dimension.MinusTolValue, Math.Max(tolTxt.Length, Dimension.Precision), MidpointRounding.AwayFromZero)
+                                Dimension.DimUpperLimit = Math.Round(Dimension.Value + Dimension.PlusTolValue, Math.Max(tolTxt.Length, Dimension.Precision), MidpointRounding.AwayFromZero)
                             End If
 
                             If Dimension.IsFractional Then
