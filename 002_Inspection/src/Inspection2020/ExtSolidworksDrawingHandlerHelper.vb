@@ -347,7 +347,7 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
                             If Not dimXpertAnno.IsSuppressed() Then
                                 sketchBlockDisplayEntity = CType(dimXpertAnno.GetDisplayEntity, SolidWorks.Interop.sldworks.Annotation)
                                 If (sketchBlockDisplayEntity IsNot Nothing) AndAlso
-                                    DirectCast(sketchBlockDisplayEntity, SolidWorks.Interop.sldworks.IAnnotation).Visible Then
+                                    DirectCast(sketchBlockDisplayEntity, SolidWorks.Interop.sldworks.IAnnotation).Visible = 1 Then
                                     Dim annoName As String = CType(sketchBlockDisplayEntity, Annotation).GetName()
                                     ' Sibling annotations under the same DimXpert feature join the
                                     ' group only by type. With neither flag set, none join. With
@@ -384,7 +384,7 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
                                         ' Every node merged here takes the owning annotation's
                                         ' GUID, so the group and its members share one persistent
                                         ' id.
-                                        CADAnnotationNode.GUID = annotationGuid
+                                        If CADAnnotationNode IsNot Nothing Then CADAnnotationNode.GUID = annotationGuid
                                         If Not CADAnnotationNode Is Nothing AndAlso CADAnnotationNode.DrariViaCharacteristics IsNot Nothing AndAlso CADAnnotationNode.DrariViaCharacteristics.Count > 0 Then
                                             AddSubCADAnnotation(CADAnnotationNode, subCADAnnotationNode, CADSubAnnotationCounter)
                                             cadSubAnnotationAdded = True
@@ -442,7 +442,7 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
             Return subCADAnnotationNode
 
         Catch ex As Exception
-
+            mLogger.messageToLog(ex.ToString, False)
         End Try
 
     End Function
@@ -458,8 +458,8 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
             For i = 0 To leaderCount - 1
                 Dim ptArr = swAnnotation.GetLeaderPointsAtIndex(i)
                 Dim ub = UBound(ptArr)
-                If ub = leaderPoints(i) Then
-                    For j As Integer = 0 To ub - 1
+                If ub = UBound(leaderPoints(i)) Then
+                    For j As Integer = 0 To ub
                         If ptArr(j) <> leaderPoints(i)(j) Then
                             bMatches = False
                             Exit For
@@ -470,6 +470,7 @@ Partial Friend Class ExtSolidworksDrawingHandlerHelper
                 Else
                     bMatches = False
                 End If
+                If Not bMatches Then Exit For
             Next
         End If
         Return bMatches
