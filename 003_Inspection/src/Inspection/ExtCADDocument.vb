@@ -310,9 +310,13 @@ Public Class ExtCADDocument
             charsWithNoTablePosition.Reverse()
             For Each x As ExtDrariViaCharacteristic In charsWithNoTablePosition
                 newBindingList.Insert(x.IndexInGridView + 1, x)
-                ' Each duplicate left one slot unfilled, so dropping the last entry keeps the list
-                ' at its original length.
-                newBindingList.RemoveAt(newBindingList.Count - 1)
+                ' Each duplicate left one slot unfilled, so dropping the last unfilled slot keeps the
+                ' list at its original length.
+                Dim emptyIndex As Integer = newBindingList.Count - 1
+                Do While emptyIndex > 0 AndAlso newBindingList(emptyIndex) IsNot Nothing
+                    emptyIndex -= 1
+                Loop
+                newBindingList.RemoveAt(emptyIndex)
             Next
 
             If biggerIndexFound = False Then
