@@ -241,7 +241,7 @@ Namespace Inspection
         For Each ancestor As ExtCADObject In myAncestors.Values
             Dim idx As Integer
             For idx = 0 To theirAncestors.Count - 1
-                Dim ancestorComparison As Object = theirAncestors.Values(idx)
+                Dim ancestorComparison As Object = theirAncestors(idx)
                 If ancestor.Equals(ancestorComparison) Then
                     ' Both lists run root first. Keeping only larger indexes means the last match
                     ' wins, which is the deepest shared ancestor. With no shared ancestor the
@@ -265,6 +265,7 @@ Namespace Inspection
             If parent.Children.Count > 1 Then
                 Exit Do
             End If
+            root += 1
             parent = parent.Parent
         Loop
         Return root
