@@ -393,9 +393,9 @@ End Class
                 ' It is possible that we do not have an id for each row. Multiple rows may have to be grouped together
                 words = strValue.Split(separators)
                 For index As Integer = 0 To words.Length - 1
-                    ' The literal 0 is passed, so the ByRef increment never carries over. Every
-                    ' line gets the bare base number and an unchanged R.
-                    Inspection.ExtNoteProcessor.AddChildToNote(subNotes, subNote, words(index), attrNumbers(0), 0)
+                    ' counter is passed ByRef, so each added line gets the next sub-number and a
+                    ' lower R.
+                    Inspection.ExtNoteProcessor.AddChildToNote(subNotes, subNote, words(index), attrNumbers(0), counter)
                 Next
             Else
                 For index As Integer = 0 To matches.Count - 1
@@ -650,8 +650,11 @@ End Class
             ' system default encoding.
             fnm = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "OutputTemplates.xml")
             Dim sw As New System.IO.StreamWriter(fnm, False, System.Text.Encoding.Default)
-            sw.Write(Me.Serialize)
-            sw.Close()
+            Try
+                sw.Write(Me.Serialize)
+            Finally
+                sw.Close()
+            End Try
             Return True
         Catch ex As Exception
             MsgBox("Error serializing to file: " & fnm & " (" & ex.Message & ")" & vbCrLf & vbCrLf & ex.ToString, , "Serialization Error")
