@@ -253,13 +253,19 @@ Public Class ExtProjectTemplateXML
                     Dim installLocationProjectTemplate As String = Path.Combine(My.Application.Info.DirectoryPath, "ProjectTemplates.xml")
                     Dim localTemplateLocation As String = Path.Combine(My.Application.Info.DirectoryPath, "Templates")
                     If System.IO.File.Exists(serializedProjectTemplate) Then
-                        ProjectTemplateOptionInstance = Deserialize(serializedProjectTemplate)
+                        Dim configuredXml As ExtProjectTemplateXML = Deserialize(serializedProjectTemplate)
+                        If configuredXml IsNot Nothing Then
+                            ProjectTemplateOptionInstance = configuredXml
+                        End If
                     ElseIf IO.Directory.Exists(localTemplateLocation) Then
                         Dim deserializedTemplate As ExtProjectTemplateXML = GetProjectTemplateInstance(New String() {localTemplateLocation})
                         If deserializedTemplate IsNot Nothing AndAlso deserializedTemplate.isValid Then
                             ProjectTemplateOptionInstance = deserializedTemplate
                         ElseIf System.IO.File.Exists(installLocationProjectTemplate) Then
-                            ProjectTemplateOptionInstance = Deserialize(installLocationProjectTemplate)
+                            Dim installedXml As ExtProjectTemplateXML = Deserialize(installLocationProjectTemplate)
+                            If installedXml IsNot Nothing Then
+                                ProjectTemplateOptionInstance = installedXml
+                            End If
                         End If
                     Else
                         ' Shown when neither the configured file nor the Templates folder exists.
