@@ -189,11 +189,13 @@ Public Class ExtSheet
                         Else
                             If nodeReplaced = False Then
                                 childRemovedIndex = Me.RemoveChild(nodeToInsert, True)
-                            End If
-                            If childRemovedIndex <> -1 Then
-                                ' objectBeforeIndex was counted before the removal, so both
-                                ' indices go to GetInsertIndex.
-                                Me.InsertChild(nodeToInsert, CInt(GetInsertIndex(objectBeforeIndex, childRemovedIndex)))
+                                If childRemovedIndex <> -1 Then
+                                    ' objectBeforeIndex was counted before the removal, so both
+                                    ' indices go to GetInsertIndex.
+                                    Me.InsertChild(nodeToInsert, CInt(GetInsertIndex(objectBeforeIndex, childRemovedIndex)))
+                                End If
+                            Else
+                                Me.InsertChild(nodeToInsert, objectBeforeIndex)
                             End If
                         End If
                     End If
