@@ -124,7 +124,7 @@ Public Class ExtVendor
     End Function
 
     Public Overrides Function GetHashCode() As Integer
-        Return mName.GetHashCode
+        Return StringComparer.CurrentCultureIgnoreCase.GetHashCode(mName)
     End Function
 
     ''' <summary>
