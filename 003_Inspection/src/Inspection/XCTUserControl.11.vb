@@ -38,6 +38,7 @@ Partial Public Class XCTUserControl
 
         Dim selectedRows() As Integer = Me.gridViewCharacteristics.GetSelectedRows()
         Me.gridViewCharacteristics.ClearSelection()
+        Array.Sort(selectedRows)
 
         If selectedRows.Count = 0 Then
             Return
@@ -484,8 +485,9 @@ Partial Public Class XCTUserControl
                 End If
             Next
 
-            ' This loops over a copy because entries are removed inside it. An entry is kept only
-            ' when its sheet still exists and has a view of that name.
+            ' This loops over a copy because entries are removed inside it. A view entry is kept only
+            ' when its sheet still exists and has a view of that name, and a bare sheet entry when
+            ' its sheet still exists and has no view entry.
             Dim removeList() As String = mDataSource.TreeElements.ToArray
             For Each treeElement As String In removeList
                 Dim sheetName As String
@@ -500,7 +502,7 @@ Partial Public Class XCTUserControl
                 End If
 
                 Dim removeSheet As Boolean = True
-                Dim removeView As Boolean = True
+                Dim removeView As Boolean = (viewName <> "") OrElse mDataSource.TreeElements.Exists(Function(entry) entry.StartsWith(sheetName & "\"))
 
                 For Each sheet As ExtSheet In mDataSource.Children
                     If sheet.Name = sheetName Then
