@@ -9,18 +9,19 @@ Partial Public Class XCTUserControl
 #Region " Drag Drop Related event Functions "
 
     Private Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles TreeView1.ItemDrag
-        If Me.TreeView1.SelectedNode IsNot Nothing Then
+        Dim itemNode As TreeNode = TryCast(e.Item, TreeNode)
+        If itemNode IsNot Nothing Then
 
             ' Placeholder nodes are highlighted and never start a drag.
-            If TreeView1.SelectedNode.Text = AppStrings.txtNoBalloonedDocument Or TreeView1.SelectedNode.Text = AppStrings.txtNoBalloonedDrawing Then
-                TreeView1.SelectedNode.BackColor = Color.Yellow
+            If itemNode.Text = AppStrings.txtNoBalloonedDocument Or itemNode.Text = AppStrings.txtNoBalloonedDrawing Then
+                itemNode.BackColor = Color.Yellow
                 Exit Sub
             End If
 
             ' Dragging starts only with automatic extraction on, and not for a node whose
             ' characteristics are all locked.
             If mAutoExtraction Then
-                If checkIfAllCharacteristicsAreLockedInView(TreeView1.SelectedNode) Then
+                If checkIfAllCharacteristicsAreLockedInView(itemNode) Then
                     Exit Sub
                 End If
 
@@ -62,7 +63,7 @@ Partial Public Class XCTUserControl
                 End If
             Next
 
-            Dim gr As Graphics = TreeView1.CreateGraphics
+            Using gr As Graphics = TreeView1.CreateGraphics
             If Not (gr Is Nothing) Then
                 If tgtNode.FullPath <> TreeView1.SelectedNode.FullPath Then
                     ' The cursor's position relative to the start point decides where the insert
@@ -75,6 +76,7 @@ Partial Public Class XCTUserControl
                     End If
                 End If
             End If
+            End Using
         End If
     End Sub
 
