@@ -684,14 +684,14 @@ Partial Public Class XCTUserControl
                 ' the new children in one redraw.
                 mDataSource.Refresh()
                 gridCtrlCharacteristics.DataSource = mDataSource.Characteristics
-                gridViewCharacteristics.EndDataUpdate()
-                mPropGrid.EndUpdate()
-                mPropGrid.Refresh()
 
 
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, AppStrings.msgError)
             Finally
+                gridViewCharacteristics.EndDataUpdate()
+                mPropGrid.EndUpdate()
+                mPropGrid.Refresh()
                 mInitialized = True
             End Try
         End If
