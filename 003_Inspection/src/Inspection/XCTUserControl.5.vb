@@ -146,8 +146,10 @@ Namespace Inspection
                                         Next
                                         If parentDetected Then
                                             For Each instance As ExtDrariViaCharacteristic In groupControlsList
-                                                bindingList.Insert(k + insertLocation, instance)
-                                                insertLocation += 1
+                                                If instance.AttributeType = ExtAttributeType_e.GTOL Then
+                                                    bindingList.Insert(k + insertLocation, instance)
+                                                    insertLocation += 1
+                                                End If
                                             Next
                                         End If
 
@@ -426,8 +428,8 @@ Namespace Inspection
 
                             End If
 
-                            RaiseEvent SetGlobalUpdateFlag(True)
                         End If
+                        RaiseEvent SetGlobalUpdateFlag(True)
                     End If
                     ' This runs even when the focused row could not be read, so locked numbers are
                     ' reapplied after every accept.
@@ -515,6 +517,7 @@ Namespace Inspection
                 For value = 0 To selectedRows.Count - 1
                     selectedRowIndex = selectedRows(value)
                     parentItem = TryCast(gridViewCharacteristics.GetRow(selectedRowIndex), ExtDrariViaCharacteristic)
+                    If parentItem Is Nothing Then Continue For
                     If Not String.IsNullOrEmpty(parentItem.GroupGUID) Then
                         Dim GroupItemsList As New BindingList(Of ExtDrariViaCharacteristic)
                         GetGroupCharacteristicsList(parentItem.GroupGUID, GroupItemsList)
