@@ -257,6 +257,8 @@ Partial Public Class XCTUserControl
             Dim newGroupGUID As String = ""
             BeginDataUpdate()
             Dim hcString As String = ""
+            Try
+            Try
 
             For ind As Integer = 0 To selectedQtyRows.Count - 1
                 Dim rowInd As Integer = selectedQtyRows(ind)
@@ -291,11 +293,15 @@ Partial Public Class XCTUserControl
                 Next
                 parent.Children.Item(0).ValueString = hcString
             End If
-            EndDataUpdate()
+            Finally
+                EndDataUpdate()
+            End Try
 
             smartReorderBasedOnLockedBalloons()
 
-            RaiseEvent SetGlobalUpdateFlag(True)
+            Finally
+                RaiseEvent SetGlobalUpdateFlag(True)
+            End Try
 
             gridViewCharacteristics.ClearSelection()
 
