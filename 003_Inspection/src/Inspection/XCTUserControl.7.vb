@@ -383,6 +383,8 @@ Partial Public Class XCTUserControl
 
     End Sub
 
+    Private Shared ReadOnly mGdtFont As New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+
     Private Sub PropGrid_CustomDrawRowValueCell(ByVal sender As Object, ByVal e As DevExpress.XtraVerticalGrid.Events.CustomDrawRowValueCellEventArgs) Handles mPropGrid.CustomDrawRowValueCell
         Try
             ' Every branch sets the same GDT font so that tolerance symbol characters render in
@@ -391,15 +393,15 @@ Partial Public Class XCTUserControl
                 Dim obj As Object = gridViewCharacteristics.GetRow(gridViewCharacteristics.FocusedRowHandle)
 
                 If TypeOf obj Is ExtGTOL Then
-                    e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                    e.Appearance.Font = mGdtFont
                 ElseIf TypeOf obj Is ExtDrariViaCharacteristic Then
-                    e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                    e.Appearance.Font = mGdtFont
                 ElseIf TypeOf obj Is ExtCADAnnotation Then
                     Dim anno As ExtCADAnnotation = TryCast(obj, ExtCADAnnotation)
                     If anno.Type = ExtAttributeType_e.GTOL Then
-                        e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = mGdtFont
                     Else
-                        e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = mGdtFont
                     End If
                 End If
 
@@ -465,8 +467,8 @@ Partial Public Class XCTUserControl
                     ' Nodes are matched by Id to find the focused one. It is painted dark blue
                     ' with white text, and Handled stops the default drawing on top of it.
                     If e.Node.Id = mTree.FocusedNode.Id Then
-                        Dim selectionBrush As Brush = New SolidBrush(Color.DarkBlue)
-                        Dim selectionTextBrush As Brush = New SolidBrush(Color.White)
+                        Dim selectionBrush As Brush = Brushes.DarkBlue
+                        Dim selectionTextBrush As Brush = Brushes.White
 
                         e.Graphics.FillRectangle(selectionBrush, e.Bounds)
                         Dim r As New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
