@@ -21,6 +21,8 @@ Namespace Inspection
 Partial Public Class XCTUserControl
     Inherits System.Windows.Forms.UserControl
 
+    Private Shared ReadOnly mGdtValueFont As New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+
     Private Sub GridViewCharacteristics_RowCellStyle(ByVal sender As Object, _
                                       ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellStyleEventArgs) _
                                       Handles gridViewCharacteristics.RowCellStyle
@@ -45,9 +47,9 @@ Partial Public Class XCTUserControl
                 ElseIf e.Column.FieldName = "ValueString" Then
                     Select Case True
                         Case TypeOf oChar Is ExtGTOL
-                            e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                            e.Appearance.Font = mGdtValueFont
                         Case Else
-                            e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                            e.Appearance.Font = mGdtValueFont
                     End Select
                 End If
                 ' The lock colour applies to every column. It comes after the retired-number
@@ -88,9 +90,9 @@ Partial Public Class XCTUserControl
                 If e.Column.FieldName = "ValueString" Then
                     Select Case True
                         Case TypeOf oChar Is ExtGTOL
-                            e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                            e.Appearance.Font = mGdtValueFont
                         Case Else
-                            e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                            e.Appearance.Font = mGdtValueFont
                     End Select
                 End If
             End If
@@ -113,11 +115,11 @@ Partial Public Class XCTUserControl
             If e.Column.Name = "ValueString" Then
                 Select Case True
                     Case TypeOf drv Is ExtGTOL
-                        e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = mGdtValueFont
                     Case TypeOf drv Is ExtDrariViaCharacteristic
-                        e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = mGdtValueFont
                     Case TypeOf drv Is ExtCADAnnotation
-                        e.Appearance.Font = New System.Drawing.Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = mGdtValueFont
                 End Select
             End If
             Select Case drv.State
@@ -164,12 +166,15 @@ Partial Public Class XCTUserControl
         ' Create rectangle.
         Dim rect As New RectangleF(0, 0, lblDrariVia.Width, lblDrariVia.Height)
 
-        Dim format As New StringFormat()
-        format.LineAlignment = StringAlignment.Center
-        format.Alignment = StringAlignment.Center
-        e.Graphics.DrawString(lblDrariVia.Text, lblDrariVia.Font, _
-            New SolidBrush(Color.FromArgb(ScrollDelay, ScrollDelay, ScrollDelay)), _
-            rect, format)
+        Using format As New StringFormat()
+            format.LineAlignment = StringAlignment.Center
+            format.Alignment = StringAlignment.Center
+            Using textBrush As New SolidBrush(Color.FromArgb(ScrollDelay, ScrollDelay, ScrollDelay))
+                e.Graphics.DrawString(lblDrariVia.Text, lblDrariVia.Font, _
+                    textBrush, _
+                    rect, format)
+            End Using
+        End Using
     End Sub
 
     Private Sub btnBalloonDocument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBalloonDocument.Click
@@ -401,6 +406,8 @@ Partial Public Class XCTUserControl
 
             Exit Sub
         End If
+        SetToolStripItemVisibility(contextMenuItemAccept, False)
+        SetToolStripItemVisibility(contextMenuItemAcceptAll, False)
 
         If TypeOf focusedObject Is ExtDrariViaCharacteristic Then
             Dim oFocusedChar As ExtDrariViaCharacteristic = focusedObject
@@ -494,7 +501,7 @@ Partial Public Class XCTUserControl
                 For i As Integer = 0 To iSelectedRows.Count - 1
                     Dim iRowHandle As Integer = iSelectedRows(i)
                     Dim oChar As ExtDrariViaCharacteristic = gridViewCharacteristics.GetRow(iRowHandle)
-                    If oChar.IsBalloonNumberLocked Then
+                    If oChar IsNot Nothing AndAlso oChar.IsBalloonNumberLocked Then
                         contextMenuItemSelectExtraction.Enabled = False
                         contextMenuItemKey.Enabled = False
                         bIsLockedBalloonPresent = True
