@@ -558,8 +558,8 @@ Partial Public Class XCTUserControl
 
                 Dim children As ArrayList = CADDocument.Children
                 For i As Integer = 0 To children.Count - 1
-                    Dim sht As ExtSheet = CType(children(i), ExtSheet)
-                    Dim slottedSuccessfully As Boolean = sht.InsertionMade(j, cadAnn)
+                    Dim sht As ExtSheet = TryCast(children(i), ExtSheet)
+                    Dim slottedSuccessfully As Boolean = sht IsNot Nothing AndAlso sht.InsertionMade(j, cadAnn)
                     If slottedSuccessfully Then Exit For
                 Next
                 'Comment out below line to display only the first instance of characteristic with same balloon
