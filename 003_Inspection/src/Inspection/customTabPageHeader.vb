@@ -20,7 +20,9 @@ Public Class customTabPageHeader
 
         ' Gray shows through only where BackColor2 is not fully opaque.
         e.Graphics.FillRectangle(Brushes.Gray, selectionBounds)
-        e.Graphics.FillRectangle(New SolidBrush(pInfo.Page.Appearance.Header.BackColor2), selectionBounds)
+        Using headerBrush As New SolidBrush(pInfo.Page.Appearance.Header.BackColor2)
+            e.Graphics.FillRectangle(headerBrush, selectionBounds)
+        End Using
 
         Dim xtraPage As DevExpress.XtraTab.XtraTabPage = pInfo.Page
         If xtraPage.Name = "XtraTabPage2" Then
@@ -29,21 +31,21 @@ Public Class customTabPageHeader
         End If
         Dim ctl As System.Windows.Forms.Control = CType(e.ViewInfo.TabControl, DevExpress.XtraTab.XtraTabControl)
 
-        ' The control's Tag must already hold this dictionary. Clearing it on each draw leaves
-        ' only the last drawn page's button rectangle.
+        ' The control's Tag must already hold this dictionary. Each draw replaces only this
+        ' page's button rectangle.
         Dim dict As Dictionary(Of DevExpress.XtraTab.XtraTabPage, Rectangle) = ctl.Tag
         Dim tpvi As DevExpress.XtraTab.ViewInfo.BaseTabPageViewInfo = e.ViewInfo.SelectedTabPageViewInfo
         ' Example: bounds X=100, Y=0, Width=120 give a strip bottom of 2 and a button rectangle of
         ' (185, 3, 30, 24).
         Dim rect As New Rectangle(selectionBounds.Right - 35, selectionBounds.Bottom + 1, 30, 24)
-        dict.Clear()
+        dict.Remove(xtraPage)
         dict.Add(xtraPage, rect)
         Dim myImage As Image = My.Resources.dropDown
         Dim pt As Point = ctl.PointToClient(Cursor.Position)
 
         If rect.Contains(pt) Then
             'mouse is over the button, so we add some shading
-            Dim px As System.Drawing.Bitmap = New Bitmap(My.Resources.dropDown)
+            Dim px As System.Drawing.Bitmap = New Bitmap(myImage)
             For x As Integer = 0 To px.Width - 1
                 For y As Integer = 0 To px.Height - 1
                     Dim r As Byte = px.GetPixel(x, y).R
@@ -62,6 +64,7 @@ Public Class customTabPageHeader
             Dim pt1 As Point = New Point(left, top)
 
             e.Graphics.DrawImage(px, rect)
+            px.Dispose()
         Else
             Dim top As Integer = selectionBounds.Bottom - 3
             Dim left As Integer = selectionBounds.Right - 35
@@ -69,6 +72,7 @@ Public Class customTabPageHeader
 
             e.Graphics.DrawImage(myImage, rect)
         End If
+        myImage.Dispose()
     End Sub
 
 End Class
