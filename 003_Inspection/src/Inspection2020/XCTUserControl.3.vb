@@ -784,7 +784,7 @@ Partial Public Class XCTUserControl
 
                 Else ' Bug #3630 - moving a sub-note external to the group parent goes to the wrong group and also separates the new member.
                     ' Prepare the node move.
-                    Dim targetNodes As TreeListNodes = targetNode.ParentNode.Nodes
+                    Dim targetNodes As TreeListNodes = If(targetNode.ParentNode IsNot Nothing, targetNode.ParentNode.Nodes, mTreeList.Nodes)
                     Dim dragNodeIndex As Int32
                     Dim targetNodeIndex As Int32
 
@@ -881,8 +881,8 @@ Partial Public Class XCTUserControl
                     End If
                 End If
 
-                ' SelectItem treats this value as a grid row handle.
-                SelectItem(nodeIDtoSelect)
+                ' SelectItemInTree treats this value as a tree node id.
+                SelectItemInTree(nodeIDtoSelect)
                 result = True
             End If
 
