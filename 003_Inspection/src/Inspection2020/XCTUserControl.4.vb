@@ -328,6 +328,7 @@ Partial Public Class XCTUserControl
             ' balloons are updated.
             RaiseEvent GetAutoBalloonFlag(isAutoBalloonSet)
             If Not isAutoBalloonSet Then
+                RaiseEvent SetGlobalUpdateFlag(True)
                 Exit Sub
             End If
             Dim characteristicsList As New BindingList(Of ExtDrariViaCharacteristic)
