@@ -157,12 +157,13 @@ Partial Public Class XCTUserControl
                     selectedItem.Exploded = True
 
                     RaiseEvent SetGlobalUpdateFlag(False)
-
-                    CopySubItem(selectedItem, rowHandle)
-                    RaiseEvent ItemUpdated(Me, selectedItem)
-                    RaiseEvent RowsChanged(Me, rowHandle)
-
-                    RaiseEvent SetGlobalUpdateFlag(True)
+                    Try
+                        CopySubItem(selectedItem, rowHandle)
+                        RaiseEvent ItemUpdated(Me, selectedItem)
+                        RaiseEvent RowsChanged(Me, rowHandle)
+                    Finally
+                        RaiseEvent SetGlobalUpdateFlag(True)
+                    End Try
 
 
                 End If
@@ -211,9 +212,12 @@ Partial Public Class XCTUserControl
                 Next
 
                 RaiseEvent SetGlobalUpdateFlag(False)
-                MergeSubItems(parentObj, groupGUID, selectedItems)
-                EndDataUpdate()
-                RaiseEvent SetGlobalUpdateFlag(True)
+                Try
+                    MergeSubItems(parentObj, groupGUID, selectedItems)
+                Finally
+                    EndDataUpdate()
+                    RaiseEvent SetGlobalUpdateFlag(True)
+                End Try
                 'End Data Update
                 gridViewCharacteristics.ClearSelection()
                 ' Reselects the row that had focus before the merge.
@@ -278,16 +282,17 @@ Partial Public Class XCTUserControl
                 Next
                 'Begin Data Update
                 BeginDataUpdate()
-                'Group them all together. Return the guid of the group so we can save it.
-                Dim groupGUID As String = ExtDrariViaCharacteristic.Group(itemList, False)
-                mDataSource.GroupGUIDs.Add(groupGUID)
+                Try
+                    'Group them all together. Return the guid of the group so we can save it.
+                    Dim groupGUID As String = ExtDrariViaCharacteristic.Group(itemList, False)
+                    mDataSource.GroupGUIDs.Add(groupGUID)
+                Finally
+                    RaiseEvent SetGlobalUpdateFlag(False)
 
+                    EndDataUpdate()
 
-                RaiseEvent SetGlobalUpdateFlag(False)
-
-                EndDataUpdate()
-
-                RaiseEvent SetGlobalUpdateFlag(True)
+                    RaiseEvent SetGlobalUpdateFlag(True)
+                End Try
 
                 'Bulk update balloons of selected characteristics
                 Dim autoBalloonFlag As Boolean = True
