@@ -41,6 +41,8 @@ Partial Public Class XCTUserControl
 
     Inherits System.Windows.Forms.UserControl
 
+    Private Shared ReadOnly sGdtValueFont As New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+
     ''' <summary> Handles event when any of the property grid cells is changed. </summary>
     ''' <remarks>
     ''' <para> Updates the current IX data model afterwards. </para>
@@ -341,6 +343,8 @@ Partial Public Class XCTUserControl
 
                     Dim rectangle As RectangleF = New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                     e.Graphics.DrawString(e.CellText, e.Appearance.Font, textBrush, rectangle, e.Appearance.GetStringFormat())
+                    fillBrush.Dispose()
+                    textBrush.Dispose()
                     e.Handled = True
                 End If
             End If
@@ -380,10 +384,10 @@ Partial Public Class XCTUserControl
                     Dim type As Type = character.GetType
                     If TypeOf character Is ExtGTOL Then
 
-                        e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = sGdtValueFont
                     Else
 
-                        e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                        e.Appearance.Font = sGdtValueFont
                     End If
                 End If
                 ' State colours are applied after the column styling, so the Missing, Updated and
@@ -418,13 +422,13 @@ Partial Public Class XCTUserControl
                 Dim type As Type = data.GetType
                 If TypeOf data Is ExtGTOL Then
 
-                    e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                    e.Appearance.Font = sGdtValueFont
                 ElseIf TypeOf data Is ExtDrariViaCharacteristic Then
 
-                    e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                    e.Appearance.Font = sGdtValueFont
                 ElseIf TypeOf data Is ExtCADAnnotation Then
 
-                    e.Appearance.Font = New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+                    e.Appearance.Font = sGdtValueFont
 
                 End If
             End If
