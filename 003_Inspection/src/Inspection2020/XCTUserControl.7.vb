@@ -432,7 +432,7 @@ Partial Public Class XCTUserControl
         If Not CADObject Is Nothing Then
             If fieldName.Equals("Selected") Then
                 Dim currentState As ExtCADObjectState = CADObject.State
-                If Not currentState.Equals(newValue) Then
+                If Not If(newValue.Equals(True), currentState = ExtCADObjectState.Selected, currentState = ExtCADObjectState.NotSelected) Then
                     ' Selecting propagates upward, so every ancestor is marked Selected and raises
                     ' ItemAdded. Deselecting changes only this object. Children are not visited
                     ' for "Selected".
