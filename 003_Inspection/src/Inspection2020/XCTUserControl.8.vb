@@ -605,7 +605,9 @@ Partial Public Class XCTUserControl
         If view Is Nothing Then Return
         Dim targetInfo As GridHitInfo = view.CalcHitInfo(grid.PointToClient(New Point(e.X, e.Y)))
         If targetInfo Is Nothing Then Return
-        Dim sourceRowHandle As Integer = downHitInfo.RowHandle
+        Dim sourceInfo As GridHitInfo = TryCast(e.Data.GetData(GetType(GridHitInfo)), GridHitInfo)
+        If sourceInfo Is Nothing Then Return
+        Dim sourceRowHandle As Integer = sourceInfo.RowHandle
         Dim targetRowHandle As Integer = targetInfo.RowHandle
         ' MoveRow runs with the global update flag off, and the flag is turned back on afterwards.
         RaiseEvent SetGlobalUpdateFlag(False)
