@@ -156,7 +156,7 @@ Namespace Inspection2020
             AddElementInTable(dataList, targetRow)
 
             UpdateUI()
-            UpdateBalloons(sourceRow, targetRow)
+            UpdateBalloons(Math.Min(Math.Min(sourceRow, selectedRows(0)), targetRow), Math.Max(Math.Max(sourceRow, selectedRows(selectedRows.Count - 1)), targetRow + dataList.Count - 1))
             RaiseEvent RowMoved(True)
         End Sub
 
