@@ -3,6 +3,7 @@ Public Class frm_xPathEditor
     Private XL As Object
     Private XLWorkbook As Object
     Private bDisplayAlerts As Boolean
+    Private bDisplayAlertsSaved As Boolean = False
     Private Const preTag1 As String = "iex:DRARIVIA/"
     ''' <summary>
     ''' Thirty rows of two columns. Column 0 is a path that still lacks preTag1, and column 1 is its
@@ -595,9 +596,12 @@ Public Class frm_xPathEditor
                         End Try
                     Finally
                         ' This runs whether or not the open succeeded. Alerts stay off until
-                        ' FormClosing restores the saved value or Excel exits. Each call
-                        ' overwrites the saved value.
-                        bDisplayAlerts = XL.displayalerts
+                        ' FormClosing restores the saved value or Excel exits. Only the
+                        ' first call saves the value.
+                        If Not bDisplayAlertsSaved Then
+                            bDisplayAlerts = XL.displayalerts
+                            bDisplayAlertsSaved = True
+                        End If
                         XL.displayalerts = False
                     End Try
                 End If
