@@ -168,6 +168,7 @@ Namespace Inspection
 				Else
 					' Single-sheet mode fills only the template's active sheet.
 					currentWorksheet = book.ActiveSheet
+					rowsProcessed.Clear()
 					If SetSheetVisibility(currentWorksheet, True) Then firstsheetHidden = True
 					PopulateCells(xmlDocument, currentWorksheet)
 					If firstsheetHidden Then
@@ -253,7 +254,8 @@ Namespace Inspection
 
 		''' <summary>
 		''' Goto changes the active sheet and selection. The first matching name that lands on the
-		''' given sheet wins; no match or any error returns Nothing.
+		''' given sheet wins; a name that cannot be reached is skipped; no match or any other error
+		''' returns Nothing.
 		''' </summary>
 		Private Function GetIXFooterRow(ByRef sheet As Microsoft.Office.Interop.Excel.Worksheet) As Microsoft.Office.Interop.Excel.Range
 			Dim result As Microsoft.Office.Interop.Excel.Range = Nothing
@@ -269,13 +271,17 @@ Namespace Inspection
 				For Each item As Microsoft.Office.Interop.Excel.Name In names
 					Dim nameString = item.Name
 					If nameString.Contains("IXFooterRow") Then
-						myXL.Application.Goto(nameString, False)
-						Dim activeWindow As Microsoft.Office.Interop.Excel.Window = myXL.Application.ActiveWindow
+						Try
+							myXL.Application.Goto(nameString, False)
+							Dim activeWindow As Microsoft.Office.Interop.Excel.Window = myXL.Application.ActiveWindow
 
-						If CType(myXL.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Equals(sheet) Then
-							result = activeWindow.RangeSelection
-							Exit For
-						End If
+							If CType(myXL.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Equals(sheet) Then
+								result = activeWindow.RangeSelection
+								Exit For
+							End If
+						Catch exName As Exception
+							' A name on another, still hidden sheet cannot be reached and is skipped.
+						End Try
 					End If
 				Next
 
