@@ -226,14 +226,16 @@ Partial Public Class XCTUserControl
                         characteristic.Exploded = True
 
                         RaiseEvent SetGlobalUpdateFlag(False)
+                        Try
+                            CopySubItem(characteristic, focusedRowHandle)
 
-                        CopySubItem(characteristic, focusedRowHandle)
+                            smartReorderBasedOnLockedBalloons()
 
-                        smartReorderBasedOnLockedBalloons()
-
-                        RaiseEvent ItemUpdated(Me, characteristic)
-                        RaiseEvent RowsChanged(Me, focusedRowHandle)
-                        RaiseEvent SetGlobalUpdateFlag(True)
+                            RaiseEvent ItemUpdated(Me, characteristic)
+                            RaiseEvent RowsChanged(Me, focusedRowHandle)
+                        Finally
+                            RaiseEvent SetGlobalUpdateFlag(True)
+                        End Try
                     End If
                 Catch iAx As InvalidCastException
                 End Try
