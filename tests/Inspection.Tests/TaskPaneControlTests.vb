@@ -23,6 +23,26 @@ Public Class TaskPaneControlTests
 
             pane.SelectItem(1)
             Assert.Same(rows(1), pane.PropertyGrid.SelectedObject)
+
+            ' A sheet whose only annotation sits on the sheet itself keeps its node too.
+            Dim drawing = NewDrawing()
+            Dim sheet3 As New ExtSheet(drawing, "Sheet3", "s3", 2)
+            AddCharacteristic(New ExtNote(New ExtCADAnnotation(sheet3, "Note2", "a5", ExtAttributeType_e.Note), "Note2", "c5"), "BREAK EDGES")
+            pane.DataSource = drawing
+            pane.UpdateDataControls(False)
+            Assert.Equal({"Sheet1", "Sheet2", "Sheet3"}, tree.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+
+            ' A stored table order in which two rows share a position keeps every row.
+            Dim reordered = NewDrawing()
+            Dim positions = {0, 3, 1, 3}
+            Dim stored = reordered.Characteristics.ToList()
+            For i = 0 To stored.Count - 1
+                stored(i).IndexInGridView = positions(i)
+            Next
+            reordered.Refresh()
+            pane.DataSource = reordered
+            pane.UpdateDataControls(False)
+            Assert.Equal({"25.4", "DEBURR", "12.7", "8.0"}, Enumerable.Range(0, view.RowCount).Select(Function(i) CType(view.GetRow(i), ExtDrariViaCharacteristic).ValueString))
         End Using
     End Sub
 

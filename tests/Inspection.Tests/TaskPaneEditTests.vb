@@ -108,6 +108,14 @@ Public Class TaskPaneEditTests
             Assert.Equal(ExtCADObjectState.Selected, all(1).State)
             Assert.Null(all(3).Parent)
             Assert.Equal({"1", "2", "3"}, rows.Select(Function(c) c.BalloonNumber))
+
+            ' With automatic balloons off, Accept still hands the global updates back.
+            Dim flags As New List(Of Boolean)
+            AddHandler pane.GetAutoBalloonFlag, Sub(ByRef status As Boolean) status = False
+            AddHandler pane.SetGlobalUpdateFlag, Sub(status As Boolean) flags.Add(status)
+            pane.gridViewCharacteristics.FocusedRowHandle = 0
+            pane.contextMenuItemAccept.PerformClick()
+            Assert.Equal({False, True}, flags)
         End Using
     End Sub
 
