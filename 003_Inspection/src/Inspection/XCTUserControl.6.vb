@@ -226,14 +226,16 @@ Partial Public Class XCTUserControl
                         characteristic.Exploded = True
 
                         RaiseEvent SetGlobalUpdateFlag(False)
+                        Try
+                            CopySubItem(characteristic, focusedRowHandle)
 
-                        CopySubItem(characteristic, focusedRowHandle)
+                            smartReorderBasedOnLockedBalloons()
 
-                        smartReorderBasedOnLockedBalloons()
-
-                        RaiseEvent ItemUpdated(Me, characteristic)
-                        RaiseEvent RowsChanged(Me, focusedRowHandle)
-                        RaiseEvent SetGlobalUpdateFlag(True)
+                            RaiseEvent ItemUpdated(Me, characteristic)
+                            RaiseEvent RowsChanged(Me, focusedRowHandle)
+                        Finally
+                            RaiseEvent SetGlobalUpdateFlag(True)
+                        End Try
                     End If
                 Catch iAx As InvalidCastException
                 End Try
@@ -257,6 +259,8 @@ Partial Public Class XCTUserControl
             Dim newGroupGUID As String = ""
             BeginDataUpdate()
             Dim hcString As String = ""
+            Try
+            Try
 
             For ind As Integer = 0 To selectedQtyRows.Count - 1
                 Dim rowInd As Integer = selectedQtyRows(ind)
@@ -291,11 +295,15 @@ Partial Public Class XCTUserControl
                 Next
                 parent.Children.Item(0).ValueString = hcString
             End If
-            EndDataUpdate()
+            Finally
+                EndDataUpdate()
+            End Try
 
             smartReorderBasedOnLockedBalloons()
 
-            RaiseEvent SetGlobalUpdateFlag(True)
+            Finally
+                RaiseEvent SetGlobalUpdateFlag(True)
+            End Try
 
             gridViewCharacteristics.ClearSelection()
 
