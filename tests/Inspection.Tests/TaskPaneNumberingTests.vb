@@ -61,8 +61,6 @@ Public Class TaskPaneNumberingTests
         Return backColor
     End Function
 
-    ' J6
-
     <Fact>
     Public Sub NumbersStartAtTheStartNumberWithPrefixOrKeyPrefix()
         Using form As New Form(), pane As New XCTUserControl()
@@ -131,8 +129,6 @@ Public Class TaskPaneNumberingTests
         End Using
     End Sub
 
-    ' J7
-
     <Fact>
     Public Sub DeselectingARowRetiresItsNumberWhileBalloonsAreLockedAndSelectingUnretiresIt()
         Using form As New Form(), pane As New XCTUserControl()
@@ -170,8 +166,6 @@ Public Class TaskPaneNumberingTests
             Assert.Empty(retired)
         End Using
     End Sub
-
-    ' J14
 
     <Fact>
     Public Sub SplitByQuantityGivesNumberedCopiesAndMergeBringsThemBack()
@@ -253,8 +247,6 @@ Public Class TaskPaneNumberingTests
             Assert.False(pane.contextMenuItemQtyMerge.Enabled)
         End Using
     End Sub
-
-    ' J15
 
     <Fact>
     Public Sub GroupUngroupAndGroupWithASharedBalloonFromTheMenu()
