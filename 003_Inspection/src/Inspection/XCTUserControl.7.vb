@@ -383,8 +383,6 @@ Partial Public Class XCTUserControl
 
     End Sub
 
-    Private Shared ReadOnly mGdtFont As New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
-
     Private Sub PropGrid_CustomDrawRowValueCell(ByVal sender As Object, ByVal e As DevExpress.XtraVerticalGrid.Events.CustomDrawRowValueCellEventArgs) Handles mPropGrid.CustomDrawRowValueCell
         Try
             ' Every branch sets the same GDT font so that tolerance symbol characters render in
@@ -393,15 +391,15 @@ Partial Public Class XCTUserControl
                 Dim obj As Object = gridViewCharacteristics.GetRow(gridViewCharacteristics.FocusedRowHandle)
 
                 If TypeOf obj Is ExtGTOL Then
-                    e.Appearance.Font = mGdtFont
+                    e.Appearance.Font = mGdtValueFont
                 ElseIf TypeOf obj Is ExtDrariViaCharacteristic Then
-                    e.Appearance.Font = mGdtFont
+                    e.Appearance.Font = mGdtValueFont
                 ElseIf TypeOf obj Is ExtCADAnnotation Then
                     Dim anno As ExtCADAnnotation = TryCast(obj, ExtCADAnnotation)
                     If anno.Type = ExtAttributeType_e.GTOL Then
-                        e.Appearance.Font = mGdtFont
+                        e.Appearance.Font = mGdtValueFont
                     Else
-                        e.Appearance.Font = mGdtFont
+                        e.Appearance.Font = mGdtValueFont
                     End If
                 End If
 

@@ -41,7 +41,7 @@ Partial Public Class XCTUserControl
 
     Inherits System.Windows.Forms.UserControl
 
-    Private Shared ReadOnly sGdtValueFont As New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
+    Private Shared ReadOnly mGdtValueFont As New Font("SOLIDWORKS GDT", 10, FontStyle.Regular)
 
     ''' <summary> Handles event when any of the property grid cells is changed. </summary>
     ''' <remarks>
@@ -384,10 +384,10 @@ Partial Public Class XCTUserControl
                     Dim type As Type = character.GetType
                     If TypeOf character Is ExtGTOL Then
 
-                        e.Appearance.Font = sGdtValueFont
+                        e.Appearance.Font = mGdtValueFont
                     Else
 
-                        e.Appearance.Font = sGdtValueFont
+                        e.Appearance.Font = mGdtValueFont
                     End If
                 End If
                 ' State colours are applied after the column styling, so the Missing, Updated and
@@ -422,13 +422,13 @@ Partial Public Class XCTUserControl
                 Dim type As Type = data.GetType
                 If TypeOf data Is ExtGTOL Then
 
-                    e.Appearance.Font = sGdtValueFont
+                    e.Appearance.Font = mGdtValueFont
                 ElseIf TypeOf data Is ExtDrariViaCharacteristic Then
 
-                    e.Appearance.Font = sGdtValueFont
+                    e.Appearance.Font = mGdtValueFont
                 ElseIf TypeOf data Is ExtCADAnnotation Then
 
-                    e.Appearance.Font = sGdtValueFont
+                    e.Appearance.Font = mGdtValueFont
 
                 End If
             End If
