@@ -25,6 +25,11 @@ Public Class TaskPaneDragTests
             Assert.Equal({"1", "2", "3", "4"}, Rows(pane).Select(Function(c) c.BalloonNumber))
             Assert.Equal({"1", "Sheet1", "N/A", "Note", "DEBURR"}, pane.gridCtrlCharacteristics.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.FormattedValue)))
             Assert.Equal({"UpdateSelectedCharactersticsBalloon 3", "RowMoved"}, raised)
+
+            ' Text dragged in from another program is ignored.
+            Dim pt As Drawing.Point = pane.gridCtrlCharacteristics.PointToScreen(New Drawing.Point(5, 5))
+            CallPrivate(pane, "gridCtrlCharacteristics_DragDrop", pane.gridCtrlCharacteristics, New DragEventArgs(New DataObject("9.9"), 0, pt.X, pt.Y, DragDropEffects.Move, DragDropEffects.Move))
+            Assert.Equal({"DEBURR", "25.4", "12.7", "8.0"}, Rows(pane).Select(Function(c) c.ValueString))
         End Using
     End Sub
 

@@ -482,7 +482,8 @@ Partial Public Class XCTUserControl
         Dim view As GridView = CType(grid.MainView, GridView)
         If view Is Nothing Then Return
         Dim hitInfoTarget As GridHitInfo = view.CalcHitInfo(grid.PointToClient(New Point(e.X, e.Y)))
-        If hitInfoTarget Is Nothing Then Return
+        ' Only a row dragged from this grid is moved; data from elsewhere is ignored.
+        If hitInfoTarget Is Nothing OrElse e.Data.GetData(GetType(GridHitInfo)) Is Nothing Then Return
 
         Dim sourceRowHandle As Integer
         Dim targetRowHandle As Integer
