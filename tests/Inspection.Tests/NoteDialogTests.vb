@@ -53,6 +53,19 @@ Public Class NoteDialogTests
             Dim shown = pane.gridCtrlCharacteristics.Rows.Cast(Of DataGridViewRow)()
             Assert.Equal({"1", "2", "3.1", "3.2", "4"}, shown.Select(Function(r) CStr(r.Cells("gridColCharNo").Value)))
             Assert.Equal({"25.4", "12.7", "1. DEBURR", "2. BREAK EDGES", "8.0"}, shown.Select(Function(r) CStr(r.Cells("gridColSpec").Value)))
+
+            ' Saved as XML without the first part and loaded back, the second part keeps its
+            ' subgroup and can be removed.
+            Dim first As ExtNote = view.GetRow(2)
+            first.Parent.RemoveChild(first)
+            Dim serializer As New Xml.Serialization.XmlSerializer(GetType(ExtCADDrawing), {GetType(ExtDimension), GetType(ExtNote)})
+            Dim saved As New IO.StringWriter()
+            serializer.Serialize(saved, pane.DataSource)
+            Dim loaded As ExtCADDrawing = serializer.Deserialize(New IO.StringReader(saved.ToString()))
+            Dim note As ExtCADAnnotation = CType(loaded.Children(0), ExtSheet).Children.OfType(Of ExtCADAnnotation)().Single()
+            Dim second As ExtNote = note.Children(0)
+            Assert.Equal({"2. BREAK EDGES"}, {second.ValueString})
+            Assert.Equal({0, 2}, {note.RemoveChild(second), note.SubGroupCount})
         End Using
     End Sub
 

@@ -181,6 +181,18 @@ Public Class TaskPaneNumberingTests
             MenuClick(pane, pane.contextMenuItemQtyMerge, 1, 2, 3, 4)
             Assert.Equal({"1", "2", "3", "4"}, Numbers(pane))
             Assert.Equal(4, Rows(pane)(1).AttributeOccurrences)
+
+            ' The model's merge with an empty list merges every child.
+            MenuClick(pane, pane.contextMenuItemQtySplit, 1)
+            Dim annotation As ExtCADAnnotation = Rows(pane)(1).Parent
+            annotation.MergeChildren(New List(Of ExtDrariViaCharacteristic))
+            Assert.Equal({4}, annotation.Children.Cast(Of ExtDrariViaCharacteristic)().Select(Function(c) c.AttributeOccurrences))
+
+            ' Copies after a last child with a one-part number go on from it as from "2.1".
+            Dim second As New ExtDimension(annotation, "D2b", "c2b") With {.AttributeNumber = "3"}
+            annotation.AddChild(second)
+            annotation.CopyChild(annotation.Children(0), 2, "")
+            Assert.Equal({"2", "3", "3.2", "3.3"}, annotation.Children.Cast(Of ExtDrariViaCharacteristic)().Select(Function(c) c.AttributeNumber))
         End Using
     End Sub
 

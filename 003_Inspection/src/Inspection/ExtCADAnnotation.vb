@@ -47,12 +47,21 @@ Public Class ExtCADAnnotation
     End Function
 
     ''' <summary>
-    ''' Serialized as one flat list. On load the setter sends each item back through AddChild, which
-    ''' rebuilds the subgroups from each item's SubGroup value.
+    ''' Serialized as one flat list. On load the serializer adds each item to the base list that the
+    ''' getter returns; the next read sends them through AddChild, which rebuilds the subgroups from
+    ''' each item's SubGroup value.
     ''' </summary>
     <XmlElement(GetType(ExtDrariViaCharacteristic), ElementName:="ExtDrariViaCharacteristic")> _
     Public Property DrariViaCharacteristics() As ArrayList
         Get
+            ' Characteristics that the serializer added to the base list on load go through AddChild.
+            If mGroupedChildren.Count = 0 AndAlso MyBase.Children.Count > 0 AndAlso TypeOf MyBase.Children(0) Is ExtDrariViaCharacteristic Then
+                Dim loaded As ArrayList = MyBase.Children
+                MyBase.Children = New ArrayList
+                For Each child As ExtCADObject In loaded
+                    Me.AddChild(child)
+                Next
+            End If
             Dim retArray As ArrayList = New ArrayList
             ' With any subgroups present this is a new flattened list, so adding to it or clearing
             ' it leaves the subgroups unchanged. Otherwise the base list itself is returned.
@@ -98,14 +107,12 @@ Public Class ExtCADAnnotation
         If Not icChild Is Nothing Then
             icChild.Parent = Me
             Dim subGroup As ArrayList
-            ' A SubGroup past the end always opens one new subgroup at the end. A SubGroup of 5
-            ' with 2 subgroups lands in subgroup 2, and its SubGroup value is not changed.
-            If icChild.SubGroup >= mGroupedChildren.Count Then
-                subGroup = New ArrayList
-                mGroupedChildren.Add(subGroup)
-            Else
-                subGroup = mGroupedChildren(icChild.SubGroup)
-            End If
+            ' A SubGroup past the end opens empty subgroups up to it, as a subgroup emptied before a
+            ' save is not written. A SubGroup of 5 with 2 subgroups lands in a new subgroup 5.
+            Do While icChild.SubGroup >= mGroupedChildren.Count
+                mGroupedChildren.Add(New ArrayList)
+            Loop
+            subGroup = mGroupedChildren(icChild.SubGroup)
 
             Dim subGroupIndex As Integer = subGroup.Add(icChild)
             icChild.SubGroupIndex = subGroupIndex
@@ -281,6 +288,7 @@ Public Class ExtCADAnnotation
     ''' characteristics.
     ''' </summary>
     Public Overloads Sub MergeChildren(ByRef children As List(Of ExtDrariViaCharacteristic))
+        If children Is Nothing OrElse children.Count = 0 Then children = Me.Children.Cast(Of ExtDrariViaCharacteristic)().ToList()
         Dim numberOfChildren As Integer = children.Count
 
         If Not children Is Nothing AndAlso numberOfChildren > 1 Then
@@ -337,6 +345,8 @@ Public Class ExtCADAnnotation
                 'get the last characteristic so a starting index can be calculated
                 Dim lastChar As ExtDrariViaCharacteristic = subGroup(subGroup.Count - 1)
                 balloonParts = ExtCommonModule.ParseNumberFromString2(lastChar.AttributeNumber)
+                ' A single-part number such as "7" counts as "7.1", as for the only child above.
+                If balloonParts.Length = 1 Then balloonParts = {balloonParts(0), 1}
                 ' The last part is the running suffix. For example, if "12.3" parses to {12, 3},
                 ' the suffix is 3 and the prefix becomes {12}, so copies are numbered 12.4, 12.5
                 ' and so on.
