@@ -188,7 +188,7 @@ Public Class TaskPaneNumberingTests
             annotation.MergeChildren(New List(Of ExtDrariViaCharacteristic))
             Assert.Equal({4}, annotation.Children.Cast(Of ExtDrariViaCharacteristic)().Select(Function(c) c.AttributeOccurrences))
 
-            ' Copies after a last child with a one-part number go on from it as from "2.1".
+            ' Copies after a last child with a one-part number go on from it as from "3.1".
             Dim second As New ExtDimension(annotation, "D2b", "c2b") With {.AttributeNumber = "3"}
             annotation.AddChild(second)
             annotation.CopyChild(annotation.Children(0), 2, "")

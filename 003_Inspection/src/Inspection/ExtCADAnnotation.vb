@@ -48,19 +48,17 @@ Public Class ExtCADAnnotation
 
     ''' <summary>
     ''' Serialized as one flat list. On load the serializer adds each item to the base list that the
-    ''' getter returns; the next read sends them through AddChild, which rebuilds the subgroups from
-    ''' each item's SubGroup value.
+    ''' getter returns; the next read hands them to the setter, which sends each through AddChild to
+    ''' rebuild the subgroups from each item's SubGroup value.
     ''' </summary>
     <XmlElement(GetType(ExtDrariViaCharacteristic), ElementName:="ExtDrariViaCharacteristic")> _
     Public Property DrariViaCharacteristics() As ArrayList
         Get
-            ' Characteristics that the serializer added to the base list on load go through AddChild.
+            ' Characteristics that the serializer added to the base list on load go to the setter.
             If mGroupedChildren.Count = 0 AndAlso MyBase.Children.Count > 0 AndAlso TypeOf MyBase.Children(0) Is ExtDrariViaCharacteristic Then
                 Dim loaded As ArrayList = MyBase.Children
                 MyBase.Children = New ArrayList
-                For Each child As ExtCADObject In loaded
-                    Me.AddChild(child)
-                Next
+                Me.DrariViaCharacteristics = loaded
             End If
             Dim retArray As ArrayList = New ArrayList
             ' With any subgroups present this is a new flattened list, so adding to it or clearing
